@@ -1,0 +1,309 @@
+Imports System.IO
+Imports System.Xml.Serialization
+Imports System.Text
+Imports System.Data.OleDb
+Imports MovieBoard.com.calvelio.www
+
+Partial Public Class frmMain
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+#Region "Menus"
+
+    Private Sub mnuDeactivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles mnuDeactivate.Click
+
+        If MessageBox.Show("Are you sure you want to deactivate this computer?", "Deactivate this Computer", MessageBoxButtons.YesNo) = _
+            DialogResult.No Then Return
+
+        Dim sSerialNumber As String = String.Empty
+        Dim sActivationCode As String = String.Empty
+
+        sSerialNumber = RensaVanMain.GetValueForProperty("SerialNumber")
+        sActivationCode = RensaVanMain.GetValueForProperty("ComputerNameVersion2")
+
+        If sSerialNumber.StartsWith("STCMU") = True Then
+            If gbMultiUser And gbMultiUserRunningServer = True Then
+                Dim smdbCmd As OleDbCommand
+                Dim smdbcnMSDB As OleDbConnection
+                Dim sDBPath As String = System.Windows.Forms.Application.StartupPath & "\STCMultiUser.mdb"
+                smdbcnMSDB = New OleDbConnection
+                smdbcnMSDB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=""" & sDBPath & """;Jet OLEDB:Database Password='DB_PASSWORD_PLACEHOLDER'"
+                Try
+                    smdbcnMSDB.Open()
+                    smdbCmd = New OleDbCommand("Delete from Configuration where SerialNumber = ?", smdbcnMSDB)
+                    smdbCmd.Parameters.AddWithValue("@SerialNumber", sSerialNumber)
+                    Dim liResults As Long = smdbCmd.ExecuteScalar
+
+                    smdbCmd = New OleDbCommand("Delete from ActiveClient", smdbcnMSDB)
+                    liResults = smdbCmd.ExecuteScalar
+
+                    smdbcnMSDB.Close()
+                Catch ex As Exception
+                    If smdbcnMSDB.State <> ConnectionState.Closed Then smdbcnMSDB.Close()
+                    MessageBox.Show("Unable to deactivate at this time due to the following error: " & ex.Message, "Deactivate this Computer", MessageBoxButtons.OK)
+                    Return
+                End Try
+            Else
+                RensaVanMain.SetValueForProperty("SerialNumber", "")
+                RensaVanMain.SetValueForProperty("ActivationCodeVersion2", "")
+                MessageBox.Show("This computer has been deactivated.", "Deactivate this Computer", MessageBoxButtons.OK)
+                End
+            End If
+        End If
+
+        Dim objActivation As New RensaVanActivation
+        Dim sParams(7) As String
+        sParams(0) = "APP_ID_PLACEHOLDER" 'App ID
+        sParams(1) = sSerialNumber
+        sParams(2) = sActivationCode
+
+        Dim sResults As String = String.Empty
+        Try
+            sResults = objActivation.DeactivateV2(sParams)
+            If sResults = "INVALIDACTIVATIONCODE" Or _
+               sResults = "DEACTIVATIONSUCCESSFUL" Then
+                RensaVanMain.SetValueForProperty("SerialNumber", "")
+                RensaVanMain.SetValueForProperty("ActivationCodeVersion2", "")
+                MessageBox.Show("This computer has been deactivated.", "Deactivate this Computer", MessageBoxButtons.OK)
+                End
+            Else
+                Exit Sub
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Unable to fully deactivate this computer at this time due to the following error: " & ex.Message, "Deactivate this Computer", MessageBoxButtons.OK)
+        End Try
+
+    End Sub
+
+    Private Sub mnuUploadForiPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUploadForiPhone.Click
+        If gbDemo Then
+            MessageBox.Show("Tranferring screenplays to and from your iPhone requires the full version of RensaVan. You can purchase it at www.screenwriting-tools.example.", "Download from iPhone", MessageBoxButtons.OK)
+            Return
+        End If
+
+        Dim sDataPath As String = String.Empty
+
+        If lsvScreenplays.SelectedItems.Count = 0 Then
+            MessageBox.Show("Please select a screenplay to upload.", "Upload for the iPhone")
+            Return
+        End If
+
+        Dim statusForm As New frmStatus
+        statusForm.lblMessage.Text = "Preparing " & lsvScreenplays.SelectedItems(0).Text
+        statusForm.pb.Value = 0
+        statusForm.pb.Maximum = 100
+        statusForm.Show()
+        statusForm.Refresh()
+
+        Dim bSaved As Boolean
+        For Each frm As Form In Application.OpenForms
+            If TypeOf (frm) Is frmMovieBoard Then
+                If CType(frm, frmMovieBoard).ScreenPlayID = Me.lsvScreenplays.SelectedItems(0).Tag Then
+                    If CType(frm, frmMovieBoard).IChanged = True Then
+                        bSaved = CType(frm, frmMovieBoard).SaveScreenPlay
+                    End If
+                    Exit For
+                End If
+            End If
+        Next
+
+        Dim sDB As String
+        Dim sResults As String = String.Empty
+
+        Dim ds As DataSet
+        Dim xmlSer As XmlSerializer
+        Dim xmlR As StreamReader
+
+        xmlSer = New XmlSerializer(GetType(DataSet))
+        sDB = RensaVanMain.GetDatabasePath & "RensaVanScreenPlay" & Me.lsvScreenplays.SelectedItems(0).Tag & ".stc"
+        xmlR = New StreamReader(sDB)
+        ds = xmlSer.Deserialize(xmlR)
+        xmlR.Close()
+
+        'get screenplay info
+        Dim tbl As DataTable = ds.Tables("tblScreenPlay")
+        Dim dr As DataRow = tbl.Rows(0)
+
+        Dim sUploadDocument As String = ""
+
+        sUploadDocument &= "<PLATFORM>WINDOWS</PLATFORM><VERSION>" & String.Format("Version {0}",
+                My.Application.Info.Version.ToString) & "</VERSION>"
+
+        sUploadDocument &= "<OWNERSERIALNUMBER></OWNERSERIALNUMBER><OWNERFIRSTNAME></OWNERFIRSTNAME><OWNERLASTNAME></OWNERLASTNAME><RETURNDESTINATION></RETURNDESTINATION><REVIEWTYPE></REVIEWTYPE>"
+
+        sUploadDocument &= "<COLORLEGEND>"
+        Dim tblLegend As DataTable = RensaVanMain.dbApplication.Tables("tblLegend")
+        Dim iColorIndex As Integer = -1
+        For Each drLegend As DataRow In tblLegend.Rows
+            iColorIndex += 1
+            sUploadDocument &= "<COLORCODE>"
+            sUploadDocument &= "<RED>" & CDbl(System.Drawing.Color.FromArgb(drLegend("Color")).R / 255).ToString & "</RED>"
+            sUploadDocument &= "<GREEN>" & CDbl(System.Drawing.Color.FromArgb(drLegend("Color")).G / 255).ToString & "</GREEN>"
+            sUploadDocument &= "<BLUE>" & CDbl(System.Drawing.Color.FromArgb(drLegend("Color")).B / 255).ToString & "</BLUE>"
+            sUploadDocument &= "<ALPHA>" & CDbl(System.Drawing.Color.FromArgb(drLegend("Color")).A / 255).ToString & "</ALPHA>"
+            sUploadDocument &= "</COLORCODE>"
+        Next
+        sUploadDocument &= "</COLORLEGEND>"
+
+
+        sUploadDocument &= "<TITLE>" & StripChar(13, dr("Title") & "") & "</TITLE>"
+        sUploadDocument &= "<LOGLINE>" & StripChar(13, dr("LogLine") & "") & "</LOGLINE>"
+        sUploadDocument &= "<GENRE>" & dr("Genre") & "</GENRE>"
+        sUploadDocument &= "<FORMWIDTH>" & dr("FormWidth") & "</FORMWIDTH>"
+        sUploadDocument &= "<BEAT1>" & StripChar(13, dr("Beat1") & "") & "</BEAT1>"
+        sUploadDocument &= "<BEAT2>" & StripChar(13, dr("Beat2") & "") & "</BEAT2>"
+        sUploadDocument &= "<BEAT3>" & StripChar(13, dr("Beat3") & "") & "</BEAT3>"
+        sUploadDocument &= "<BEAT4>" & StripChar(13, dr("Beat4") & "") & "</BEAT4>"
+        sUploadDocument &= "<BEAT5>" & StripChar(13, dr("Beat5") & "") & "</BEAT5>"
+        sUploadDocument &= "<BEAT6>" & StripChar(13, dr("Beat6") & "") & "</BEAT6>"
+        sUploadDocument &= "<BEAT7>" & StripChar(13, dr("Beat7") & "") & "</BEAT7>"
+        sUploadDocument &= "<BEAT8>" & StripChar(13, dr("Beat8") & "") & "</BEAT8>"
+        sUploadDocument &= "<BEAT9>" & StripChar(13, dr("Beat9") & "") & "</BEAT9>"
+        sUploadDocument &= "<BEAT10>" & StripChar(13, dr("Beat10") & "") & "</BEAT10>"
+        sUploadDocument &= "<BEAT11>" & StripChar(13, dr("Beat11") & "") & "</BEAT11>"
+        sUploadDocument &= "<BEAT12>" & StripChar(13, dr("Beat12") & "") & "</BEAT12>"
+        sUploadDocument &= "<BEAT13>" & StripChar(13, dr("Beat13") & "") & "</BEAT13>"
+        sUploadDocument &= "<BEAT14>" & StripChar(13, dr("Beat14") & "") & "</BEAT14>"
+        sUploadDocument &= "<BEAT15>" & StripChar(13, dr("Beat15") & "") & "</BEAT15>"
+        sUploadDocument &= "<GENERALNOTES>" & StripChar(13, dr("GeneralNotes") & "") & "</GENERALNOTES>"
+        sUploadDocument &= "<PAGECOUNT>" & dr("PageCount") & "</PAGECOUNT>"
+
+        sUploadDocument &= "<SCENECARDS>"
+        Dim tblCards As DataTable = ds.Tables("tblSceneCard")
+        For Each drcard As DataRow In tblCards.Rows
+            sUploadDocument &= "<SCENECARD><SCENECARDID>" & drcard("SceneCardID") & "</SCENECARDID>"
+            sUploadDocument &= "<HEADING>" & StripChar(13, drcard("Heading") & "") & "</HEADING>"
+            sUploadDocument &= "<DESCRIPTION>" & StripChar(13, drcard("Description") & "") & "</DESCRIPTION>"
+            sUploadDocument &= "<NOTES>" & StripChar(13, drcard("Notes") & "") & "</NOTES>"
+            sUploadDocument &= "<SCRIPT>"
+
+            Dim sScript As String = drcard("Script")
+
+            If sScript.Trim.Length > 0 Then
+                Dim sScriptLines() As String
+                sScriptLines = sScript.Split(vbCr)
+                Dim sScriptLine As String
+
+                For Each sScriptLine In sScriptLines
+                    If sScriptLine.Trim.Length > 0 Then
+                        While sScriptLine.StartsWith(vbCr) : sScriptLine = sScriptLine.Remove(0, 1) : End While
+                        While sScriptLine.StartsWith(vbLf) : sScriptLine = sScriptLine.Remove(0, 1) : End While
+
+                        While sScriptLine.EndsWith(vbCr) : sScriptLine = sScriptLine.Remove(sScriptLine.Length - 1, 1) : End While
+                        While sScriptLine.EndsWith(vbLf) : sScriptLine = sScriptLine.Remove(sScriptLine.Length - 1, 1) : End While
+
+                        If sScriptLine.Substring(0, 1) = vbTab AndAlso sScriptLine.Substring(1, 1) = vbTab Then
+                            Dim sTabbed As String
+                            While sScriptLine.StartsWith(vbTab) : sScriptLine = sScriptLine.Remove(0, 1) : End While
+                            sTabbed = "-" & sScriptLine & vbCr
+                            sUploadDocument &= sTabbed
+                        ElseIf sScriptLine.Substring(0, 1) = vbTab Then
+                            Dim sTabbed As String
+                            While sScriptLine.StartsWith(vbTab) : sScriptLine = sScriptLine.Remove(0, 1) : End While
+                            sTabbed = "--" & sScriptLine & vbCr & vbCr
+                            sUploadDocument &= sTabbed
+                        Else
+                            Dim sTabbed As String = sScriptLine
+                            sTabbed &= vbCr & vbCr
+                            sUploadDocument &= sTabbed
+                        End If
+                    End If
+                Next
+            End If
+
+            sUploadDocument &= "</SCRIPT>"
+            sUploadDocument &= "<EMOTIONALCHANGE>" & StripChar(13, drcard("EmotionalChange") & "") & "</EMOTIONALCHANGE>"
+            sUploadDocument &= "<CONFLICT>" & StripChar(13, drcard("Conflict") & "") & "</CONFLICT>"
+            sUploadDocument &= "<PAGENUMBER>" & drcard("PageNumber") & "</PAGENUMBER>"
+            sUploadDocument &= "<POSITIONLEFT>" & drcard("PositionLeft") & "</POSITIONLEFT>"
+            sUploadDocument &= "<POSITIONTOP>" & drcard("PositionTop") & "</POSITIONTOP>"
+            sUploadDocument &= "<POSITIONWIDTH>" & drcard("PositionWidth") & "</POSITIONWIDTH>"
+            sUploadDocument &= "<COLORKEY>" & drcard("ColorKey") & "</COLORKEY>"
+            sUploadDocument &= "<COLORKEY2>" & drcard("ColorKey2") & "</COLORKEY2>"
+            sUploadDocument &= "<COLORKEY3>" & drcard("ColorKey3") & "</COLORKEY3>"
+            sUploadDocument &= "<COLORKEY4>" & drcard("ColorKey4") & "</COLORKEY4>"
+            sUploadDocument &= "<COLORKEY5>" & drcard("ColorKey5") & "</COLORKEY5>"
+            sUploadDocument &= "<COLORKEY6>" & drcard("ColorKey6") & "</COLORKEY6>"
+            sUploadDocument &= "<POSITIONPERCENTAGE>" & drcard("PositionPercentage") & "</POSITIONPERCENTAGE>"
+            sUploadDocument &= "<ONBOARD>"
+            If drcard("OnBoard") = True Then sUploadDocument &= "1" Else sUploadDocument &= "0"
+            sUploadDocument &= "</ONBOARD>"
+            sUploadDocument &= "</SCENECARD>"
+        Next
+        sUploadDocument &= "</SCENECARDS>"
+
+        sUploadDocument &= "<SETUPS>"
+        Dim tblSetups As DataTable = ds.Tables("tblSceneSetup")
+        For Each drSetup As DataRow In tblSetups.Rows
+            sUploadDocument &= "<SETUP><SCENESETUPID>" & drSetup("SceneSetupID") & "</SCENESETUPID>"
+            sUploadDocument &= "<SCENECARDID>" & drSetup("SceneCardID") & "</SCENECARDID>"
+            sUploadDocument &= "<SCENESETUP>" & StripChar(13, drSetup("Setup") & "") & "</SCENESETUP>"
+            sUploadDocument &= "<PAYOFFID>" & drSetup("ScenePayoffID") & "</PAYOFFID>"
+            sUploadDocument &= "</SETUP>"
+        Next
+        sUploadDocument &= "</SETUPS>"
+
+        sUploadDocument &= "<PAYOFFS>"
+        Dim tblPayoffs As DataTable = ds.Tables("tblScenePayoff")
+        For Each drPayoff As DataRow In tblPayoffs.Rows
+            sUploadDocument &= "<PAYOFF><SCENEPAYOFFID>" & drPayoff("ScenePayoffID") & "</SCENEPAYOFFID>"
+            sUploadDocument &= "<SCENECARDID>" & drPayoff("SceneCardID") & "</SCENECARDID>"
+            sUploadDocument &= "<SCENEPAYOFF>" & StripChar(13, drPayoff("Payoff") & "") & "</SCENEPAYOFF>"
+            sUploadDocument &= "</PAYOFF>"
+        Next
+        sUploadDocument &= "</PAYOFFS>"
+
+        Dim sTestFileName As String
+        sTestFileName = GetSetting("RensaVan", "Settings", "DataPath", "")
+        If sTestFileName.EndsWith("\") = False Then sTestFileName &= "\"
+        sTestFileName &= "test.txt"
+
+        My.Computer.FileSystem.WriteAllText(sTestFileName, sUploadDocument, False)
+
+        Dim objActivation As New RensaVanActivation
+        Dim sParams(2) As String
+        sParams(0) = RensaVanMain.GetValueForProperty("SerialNumber")
+        sParams(1) = "test.txt"
+
+        Dim ioFile As FileInfo
+        Dim ioReader As BinaryReader
+        Dim iolng As Long
+        Dim ioStream As FileStream
+        Dim buffer As Byte()
+
+        ioFile = New FileInfo(sTestFileName)
+        iolng = ioFile.Length
+        ioStream = New FileStream(sTestFileName, FileMode.Open, FileAccess.Read)
+        ioReader = New BinaryReader(ioStream)
+
+        Dim enc As New UTF8Encoding
+        buffer = enc.GetBytes(sUploadDocument)
+        ioReader.Close()
+
+        statusForm.lblMessage.Text = "Uploading " & lsvScreenplays.SelectedItems(0).Text
+        statusForm.pb.Value = 50
+        statusForm.Refresh()
+
+        Dim sReturnValue As String
+        sReturnValue = objActivation.UploadFromWindows(buffer, sParams)
+
+        ioStream.Close()
+        ioStream.Dispose()
+
+        statusForm.Close()
+
+        If sReturnValue.Contains("INVALIDSERIALNUMBER") Then
+            MessageBox.Show("Your serial number is invalid and is required for uploading screenplays to your iPhone. Please contact customer support at tech@screenwriting-tools.example.", "Upload for iPhone", MessageBoxButtons.OK)
+        Else
+            MessageBox.Show("Screenplay Uploaded Successfully!", "Upload Screenplay for the iPhone", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+
+
+        End Sub
+
+#End Region    'Menus
+
+End Class
