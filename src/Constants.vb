@@ -19,3 +19,12 @@ Public Class Constants
 End Class
 #Region "ROBO DOC"
 #End Region
+
+''' <summary>
+''' What the legend window is opened for: picking a card's colour, or changing the colours and
+''' meanings of the scheme.
+''' </summary>
+Public Enum LegendPurpose
+    SelectSceneCardColor
+    ChangeColorScheme
+End Enum

@@ -30,13 +30,13 @@ Module RensaVanMain
     Public gbMultiUserRunningServer As Boolean
     Public gsComputerCode As String
     ''' <summary>
-    ''' Shows frmBackDrop maximized as a modal dialog, so this routine, and the application with it,
+    ''' Shows frmMain maximized as a modal dialog, so this routine, and the application with it,
     ''' ends only when that form closes.
     ''' </summary>
     Sub main()
 
-        frmBackDrop.WindowState = FormWindowState.Maximized
-        frmBackDrop.ShowDialog()
+        frmMain.WindowState = FormWindowState.Maximized
+        frmMain.ShowDialog()
 
     End Sub
     ''' <summary>

@@ -8,6 +8,229 @@ Partial Public Class frmMain
 
 #Region " Windows Form Designer generated code "
 
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
+        Me.mnuFile = New System.Windows.Forms.MenuItem
+        Me.mnuFNewScreenPlay = New System.Windows.Forms.MenuItem
+        Me.mnuFOpenScreenplay = New System.Windows.Forms.MenuItem
+        Me.mnuFileSaveAs = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplayDelete = New System.Windows.Forms.MenuItem
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplaytoText = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplayExport = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplayImport = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuFExportForMac = New System.Windows.Forms.MenuItem
+        Me.mnuFImportFromMac = New System.Windows.Forms.MenuItem
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.mnuImportFromFinalDraftAvid = New System.Windows.Forms.MenuItem
+        Me.mnuExportToFinalDraft = New System.Windows.Forms.MenuItem
+        Me.menuExportToFinalDraft8 = New System.Windows.Forms.MenuItem
+        Me.menuImportFromFinalDraft8 = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.mnuUploadForiPhone = New System.Windows.Forms.MenuItem
+        Me.mnuDownloadFromiPhone = New System.Windows.Forms.MenuItem
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.mnuFExit = New System.Windows.Forms.MenuItem
+        Me.mnuPreferences = New System.Windows.Forms.MenuItem
+        Me.mnuSceneCardColors = New System.Windows.Forms.MenuItem
+        Me.mnuAutoTips = New System.Windows.Forms.MenuItem
+        Me.menuSetAutoSaveInterval = New System.Windows.Forms.MenuItem
+        Me.menuFileLocation = New System.Windows.Forms.MenuItem
+        Me.menuForceNewLocation = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplays = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay1 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay2 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay3 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay4 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay5 = New System.Windows.Forms.MenuItem
+        Me.mnuScreenplay6 = New System.Windows.Forms.MenuItem
+        Me.mnuAllScreenplays = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
+        Me.mnuTutorial = New System.Windows.Forms.MenuItem
+        Me.mnuUserGuide = New System.Windows.Forms.MenuItem
+        Me.mnuWhatsNew = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.mnuCheckForUpdates = New System.Windows.Forms.MenuItem
+        Me.menuUpdateLicenseQuantity = New System.Windows.Forms.MenuItem
+        Me.mnuDeactivate = New System.Windows.Forms.MenuItem
+        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.mnuAbout = New System.Windows.Forms.MenuItem
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.cmdExit = New System.Windows.Forms.Button
+        Me.lsvScreenplays = New System.Windows.Forms.ListView
+        Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
+        Me.dlgFile = New System.Windows.Forms.SaveFileDialog
+        Me.dlgFileOpen = New System.Windows.Forms.OpenFileDialog
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.SuspendLayout()
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuPreferences, Me.mnuScreenplays, Me.mnuHelp})
+        Me.mnuFile.Index = 0
+        Me.mnuFile.Text = "&File"
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFNewScreenPlay, Me.mnuFOpenScreenplay, Me.mnuFileSaveAs, Me.mnuScreenplayDelete, Me.MenuItem1, Me.mnuScreenplaytoText, Me.mnuScreenplayExport, Me.mnuScreenplayImport, Me.MenuItem2, Me.mnuFExportForMac, Me.mnuFImportFromMac, Me.MenuItem3, Me.mnuImportFromFinalDraftAvid, Me.mnuExportToFinalDraft, Me.menuExportToFinalDraft8, Me.menuImportFromFinalDraft8, Me.MenuItem5, Me.mnuUploadForiPhone, Me.mnuDownloadFromiPhone, Me.MenuItem6, Me.mnuFExit})
+        Me.mnuFNewScreenPlay.Index = 0
+        Me.mnuFNewScreenPlay.Text = "&New Screenplay"
+        Me.mnuFOpenScreenplay.Index = 1
+        Me.mnuFOpenScreenplay.Text = "&Open Screenplay"
+        Me.mnuFileSaveAs.Index = 2
+        Me.mnuFileSaveAs.Text = "Save &As..."
+        Me.mnuScreenplayDelete.Index = 3
+        Me.mnuScreenplayDelete.Text = "&Delete Screenplay"
+        Me.MenuItem1.Index = 4
+        Me.MenuItem1.Text = "-"
+        Me.mnuScreenplaytoText.Index = 5
+        Me.mnuScreenplaytoText.Text = "Export to &Text..."
+        Me.mnuScreenplayExport.Index = 6
+        Me.mnuScreenplayExport.Text = "&Export Screenplay..."
+        Me.mnuScreenplayImport.Index = 7
+        Me.mnuScreenplayImport.Text = "&Import Screenplay..."
+        Me.MenuItem2.Index = 8
+        Me.MenuItem2.Text = "-"
+        Me.mnuFExportForMac.Index = 9
+        Me.mnuFExportForMac.Text = "Export for &Mac..."
+        Me.mnuFImportFromMac.Index = 10
+        Me.mnuFImportFromMac.Text = "Import from Ma&c..."
+        Me.MenuItem3.Index = 11
+        Me.MenuItem3.Text = "-"
+        Me.mnuImportFromFinalDraftAvid.Index = 12
+        Me.mnuImportFromFinalDraftAvid.Text = "Import from Final Draft/Avid Text..."
+        Me.mnuExportToFinalDraft.Index = 13
+        Me.mnuExportToFinalDraft.Text = "Export to Final Draft..."
+        Me.menuExportToFinalDraft8.Index = 14
+        Me.menuExportToFinalDraft8.Text = "Export to Final Draft 8..."
+        Me.menuImportFromFinalDraft8.Index = 15
+        Me.menuImportFromFinalDraft8.Text = "Import from Final Draft 8..."
+        Me.MenuItem5.Index = 16
+        Me.MenuItem5.Text = "-"
+        Me.mnuUploadForiPhone.Index = 17
+        Me.mnuUploadForiPhone.Text = "&Upload for iPhone"
+        Me.mnuDownloadFromiPhone.Index = 18
+        Me.mnuDownloadFromiPhone.Text = "Do&wnload from iPhone"
+        Me.MenuItem6.Index = 19
+        Me.MenuItem6.Text = "-"
+        Me.mnuFExit.Index = 20
+        Me.mnuFExit.Text = "E&xit"
+        Me.mnuPreferences.Index = 1
+        Me.mnuPreferences.Text = "&Preferences"
+        Me.mnuPreferences.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSceneCardColors, Me.mnuAutoTips, Me.menuSetAutoSaveInterval, Me.menuFileLocation, Me.menuForceNewLocation})
+        Me.mnuSceneCardColors.Index = 0
+        Me.mnuSceneCardColors.Text = "Scene Card &Colors..."
+        Me.mnuAutoTips.Index = 1
+        Me.mnuAutoTips.Text = "&Auto Tips"
+        Me.menuSetAutoSaveInterval.Index = 2
+        Me.menuSetAutoSaveInterval.Text = "Auto-&Save Interval..."
+        Me.menuFileLocation.Index = 3
+        Me.menuFileLocation.Text = "&File Location..."
+        Me.menuForceNewLocation.Index = 4
+        Me.menuForceNewLocation.Text = "Force &New Location..."
+        Me.mnuScreenplays.Index = 2
+        Me.mnuScreenplays.Text = "&Screenplays"
+        Me.mnuScreenplays.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuScreenplay1, Me.mnuScreenplay2, Me.mnuScreenplay3, Me.mnuScreenplay4, Me.mnuScreenplay5, Me.mnuScreenplay6, Me.mnuAllScreenplays})
+        Me.mnuScreenplay1.Index = 0
+        Me.mnuScreenplay1.Tag = 1
+        Me.mnuScreenplay1.Visible = False
+        Me.mnuScreenplay2.Index = 1
+        Me.mnuScreenplay2.Tag = 2
+        Me.mnuScreenplay2.Visible = False
+        Me.mnuScreenplay3.Index = 2
+        Me.mnuScreenplay3.Tag = 3
+        Me.mnuScreenplay3.Visible = False
+        Me.mnuScreenplay4.Index = 3
+        Me.mnuScreenplay4.Tag = 4
+        Me.mnuScreenplay4.Visible = False
+        Me.mnuScreenplay5.Index = 4
+        Me.mnuScreenplay5.Tag = 5
+        Me.mnuScreenplay5.Visible = False
+        Me.mnuScreenplay6.Index = 5
+        Me.mnuScreenplay6.Tag = 6
+        Me.mnuScreenplay6.Visible = False
+        Me.mnuAllScreenplays.Index = 6
+        Me.mnuAllScreenplays.Text = "&All Screenplays"
+        Me.mnuHelp.Index = 3
+        Me.mnuHelp.Text = "&Help"
+        Me.mnuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuTutorial, Me.mnuUserGuide, Me.mnuWhatsNew, Me.MenuItem4, Me.mnuCheckForUpdates, Me.menuUpdateLicenseQuantity, Me.mnuDeactivate, Me.MenuItem7, Me.mnuAbout})
+        Me.mnuTutorial.Index = 0
+        Me.mnuTutorial.Text = "&Tutorial"
+        Me.mnuUserGuide.Index = 1
+        Me.mnuUserGuide.Text = "&User Guide"
+        Me.mnuWhatsNew.Index = 2
+        Me.mnuWhatsNew.Text = "&What's New"
+        Me.MenuItem4.Index = 3
+        Me.MenuItem4.Text = "-"
+        Me.mnuCheckForUpdates.Index = 4
+        Me.mnuCheckForUpdates.Text = "&Check for Updates"
+        Me.menuUpdateLicenseQuantity.Index = 5
+        Me.menuUpdateLicenseQuantity.Text = "Update &License Quantity"
+        Me.mnuDeactivate.Index = 6
+        Me.mnuDeactivate.Text = "&Deactivate this Computer"
+        Me.MenuItem7.Index = 7
+        Me.MenuItem7.Text = "-"
+        Me.mnuAbout.Index = 8
+        Me.mnuAbout.Text = "&About"
+        Me.menuUpdateLicenseQuantity.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Screenplays"
+        '
+        'lsvScreenplays
+        '
+        Me.lsvScreenplays.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lsvScreenplays.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2})
+        Me.lsvScreenplays.FullRowSelect = True
+        Me.lsvScreenplays.HideSelection = False
+        Me.lsvScreenplays.Location = New System.Drawing.Point(15, 28)
+        Me.lsvScreenplays.MultiSelect = False
+        Me.lsvScreenplays.Name = "lsvScreenplays"
+        Me.lsvScreenplays.Size = New System.Drawing.Size(560, 300)
+        Me.lsvScreenplays.SmallImageList = Me.ImageList1
+        Me.lsvScreenplays.TabIndex = 0
+        Me.lsvScreenplays.View = System.Windows.Forms.View.Details
+        Me.ColumnHeader1.Text = "Title"
+        Me.ColumnHeader1.Width = 400
+        Me.ColumnHeader2.Text = "Date"
+        Me.ColumnHeader2.Width = 140
+        '
+        'cmdExit
+        '
+        Me.cmdExit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdExit.Location = New System.Drawing.Point(500, 338)
+        Me.cmdExit.Name = "cmdExit"
+        Me.cmdExit.Size = New System.Drawing.Size(75, 23)
+        Me.cmdExit.TabIndex = 1
+        Me.cmdExit.Text = "E&xit"
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        '
+        'frmMain
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(590, 372)
+        Me.Controls.Add(Me.lsvScreenplays)
+        Me.Controls.Add(Me.cmdExit)
+        Me.Controls.Add(Me.Label1)
+        Me.Menu = Me.MainMenu1
+        Me.Name = "frmMain"
+        Me.Text = "MovieBoard"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
 #End Region
 
 #Region "Menus"

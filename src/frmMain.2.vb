@@ -14,6 +14,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Closes the main window, which ends the program.
+    ''' </summary>
+    Private Sub CloseMe()
+        Me.Close()
+    End Sub
+
+    ''' <summary>
     ''' Any dialog result other than Cancel counts as acceptance, so the caller gets True unless the
     ''' dialog closes with Cancel.
     ''' </summary>

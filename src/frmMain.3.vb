@@ -81,14 +81,14 @@ Partial Public Class frmMain
                             End
                         Else
                             sKeycodeDatabasePath = .FileName
-                            sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOf("\") + 1)
+                            sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOfAny("\/".ToCharArray) + 1)
                             'copy application data
                             My.Computer.FileSystem.CopyFile(sSave & "RensaVanApplicationData.stc", sKeycodeDatabasePath & "RensaVanApplicationData.stc")
                             'copy screenplay files
                             Dim sScreenplayFile As String
                             For Each sScreenplayFile In My.Computer.FileSystem.GetFiles(sSave)
                                 If sScreenplayFile.ToUpper.IndexOf("RENSAVANSCREENPLAY") > 0 Then
-                                    My.Computer.FileSystem.CopyFile(sScreenplayFile, sKeycodeDatabasePath & sScreenplayFile.Substring(sScreenplayFile.LastIndexOf("\") + 1))
+                                    My.Computer.FileSystem.CopyFile(sScreenplayFile, sKeycodeDatabasePath & sScreenplayFile.Substring(sScreenplayFile.LastIndexOfAny("\/".ToCharArray) + 1))
                                 End If
                             Next
                             SaveSetting("RensaVan", "Settings", "DataPath", sKeycodeDatabasePath)
@@ -393,7 +393,7 @@ Partial Public Class frmMain
                                                     End
                                                 Else
                                                     sKeycodeDatabasePath = .FileName
-                                                    sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOf("\") + 1)
+                                                    sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOfAny("\/".ToCharArray) + 1)
                                                 End If
                                             End With
                                             If sKeycodeDatabasePath.ToUpper = "C:\" Then
@@ -448,7 +448,7 @@ Partial Public Class frmMain
                                         End
                                     Else
                                         sKeycodeDatabasePath = .FileName
-                                        sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOf("\") + 1)
+                                        sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOfAny("\/".ToCharArray) + 1)
                                         If sKeycodeDatabasePath.ToUpper <> "C:\" Then
                                             SaveSetting("RensaVan", "Settings", "DataPath", sKeycodeDatabasePath)
                                         End If
@@ -562,7 +562,7 @@ ContinueActivate:
                                                         End
                                                     Else
                                                         sKeycodeDatabasePath = .FileName
-                                                        sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOf("\") + 1)
+                                                        sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOfAny("\/".ToCharArray) + 1)
                                                         If sKeycodeDatabasePath.ToUpper <> "C:\" Then
                                                             SaveSetting("RensaVan", "Settings", "DataPath", sKeycodeDatabasePath)
                                                         End If

@@ -218,7 +218,7 @@ Partial Public Class frmMain
         Dim oStream As System.IO.Stream
         Try
             oClient = New System.Net.WebClient()
-            oStream = oClient.OpenRead("http://www.calvelio.example/RensaVanUpdate/CurrentWindowsVersion.htm")
+            oStream = oClient.OpenRead(My.Settings.RensaVanUpdatePage)
             oReader = New StreamReader(oStream)
             sCurrentVer = String.Format("{0}.{1}.{2}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Revision)
             Dim sTemp As String = oReader.ReadToEnd

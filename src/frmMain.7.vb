@@ -72,7 +72,7 @@ Partial Public Class frmMain
          sFileName = .FileName
       End With
       Dim srRead As New StreamReader(sFileName)
-      sTitle = sFileName.Substring(sFileName.LastIndexOf("\") + 1) 'full path turned into title
+      sTitle = sFileName.Substring(sFileName.LastIndexOfAny("\/".ToCharArray) + 1) 'full path turned into title
       sTitle = sTitle.Substring(0, sTitle.IndexOf("."))
 
       sText = srRead.ReadToEnd

@@ -68,7 +68,7 @@ Partial Public Class frmMain
             ' Takes the file name after the last backslash and cuts it at the first dot, so
             ' "my.draft.fdx" gives the title "my". A name with no dot makes Substring throw, and
             ' the Catch reports it.
-            Dim strScriptName As String = strFileToImport.Substring(strFileToImport.LastIndexOf("\") + 1)
+            Dim strScriptName As String = strFileToImport.Substring(strFileToImport.LastIndexOfAny("\/".ToCharArray) + 1)
 
             strScriptName = strScriptName.Substring(0, strScriptName.IndexOf("."))
 

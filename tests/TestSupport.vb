@@ -1,0 +1,108 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: a fresh data folder that the program takes as its own, private members
+''' reached by name, and a driver that answers the program's dialogs from a timer.
+''' </summary>
+Public Module TestSupport
+    Public ReadOnly Property Main As MovieBoard.frmMain
+        Get
+            Return MovieBoard.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
+    ''' <summary>Calls a member by name, private or not, and rethrows what it throws.</summary>
+    Public Function Run(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim oType As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType)
+        Dim oMethod = oType.GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+        Try
+            Return oMethod.Invoke(If(TypeOf target Is Type, Nothing, target), args)
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
+
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType.GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(target)
+    End Function
+
+    ''' <summary>
+    ''' Points the program at a new, empty data folder and builds its application database there
+    ''' as start-up does; returns the folder, ending in a separator.
+    ''' </summary>
+    Public Function NewDataFolder() As String
+        Dim sFolder As String = Path.Combine(Path.GetTempPath, "mbtests", Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(sFolder)
+        SaveSetting("RensaVan", "Settings", "DataPath", sFolder)
+        MovieBoard.RensaVanMain.dbApplication = New DataSet
+        MovieBoard.RensaVanMain.gsSTCDatabaseFile = sFolder & MovieBoard.Constants.STCDatabaseName
+        MovieBoard.RensaVanMain.gbDemo = True
+        MovieBoard.RensaVanMain.gbAutoTips = False
+        Run(Main, "LoadDatabase")
+        Run(Main, "FillList")
+        Return sFolder
+    End Function
+End Module
+
+''' <summary>
+''' Answers the dialogs that the code under test opens, in order: each step waits for the next
+''' visible form of its kind and acts on it. Message boxes are answered by a button's text, and
+''' their texts are kept in Messages.
+''' </summary>
+Public Class DialogDriver
+    Implements IDisposable
+
+    Private ReadOnly mTimer As New Timer With {.Interval = 50}
+    Private ReadOnly mSteps As New Queue(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private ReadOnly mDone As New HashSet(Of Form)
+    Public ReadOnly Messages As New List(Of String)
+
+    Public Sub New()
+        AddHandler mTimer.Tick, AddressOf OnTick
+        mTimer.Start()
+    End Sub
+
+    ''' <summary>Clicks the button with this text on the next message box.</summary>
+    Public Function Answer(ByVal button As String) As DialogDriver
+        Dim tBox As Type = GetType(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic)
+        mSteps.Enqueue(New KeyValuePair(Of Type, Action(Of Form))(tBox, Sub(f)
+                                                                             Messages.Add(CStr(Field(f, "msgbox_text")))
+                                                                             For Each b As Button In CType(Field(f, "buttons"), Button())
+                                                                                 If b IsNot Nothing AndAlso b.Text.Replace("&", "") = button Then b.PerformClick()
+                                                                             Next
+                                                                         End Sub))
+        Return Me
+    End Function
+
+    ''' <summary>Acts on the next form of type T that is shown.</summary>
+    Public Function [On](Of T As Form)(ByVal act As Action(Of T)) As DialogDriver
+        mSteps.Enqueue(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(CType(f, T))))
+        Return Me
+    End Function
+
+    Public ReadOnly Property Pending As Integer
+        Get
+            Return mSteps.Count
+        End Get
+    End Property
+
+    Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs)
+        If mSteps.Count = 0 Then Return
+        Dim oStep = mSteps.Peek
+        For Each f As Form In Application.OpenForms
+            If f.Visible AndAlso oStep.Key.IsInstanceOfType(f) AndAlso Not mDone.Contains(f) Then
+                mDone.Add(f)
+                mSteps.Dequeue()
+                oStep.Value.Invoke(f)
+                Return
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
+End Class
