@@ -159,7 +159,7 @@ Public Class frmAddSetupPayoff
         ' Preferences are saved on every close, whether through Save, Cancel or the window's close
         ' box.
         ToolKitNET.SavePreferences(Me, My.User.Name)
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Me.DialogResult = DialogResult.None Then
             ' A close started by the user, rather than by a button, is reported to the caller as
             ' Cancel.
             Me.DialogResult = DialogResult.Cancel

@@ -177,7 +177,7 @@ Public Class frmLegend
         End If
     End Sub
 
-    Private Sub txtMeaning0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMeaning9.TextChanged, txtMeaning8.TextChanged, txtMeaning7.TextChanged, txtMeaning6.TextChanged, txtMeaning5.TextChanged, txtMeaning4.TextChanged, txtMeaning3.TextChanged, txtMeaning2.TextChanged, txtMeaning1.TextChanged
+    Private Sub txtMeaning0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMeaning0.TextChanged, txtMeaning9.TextChanged, txtMeaning8.TextChanged, txtMeaning7.TextChanged, txtMeaning6.TextChanged, txtMeaning5.TextChanged, txtMeaning4.TextChanged, txtMeaning3.TextChanged, txtMeaning2.TextChanged, txtMeaning1.TextChanged
         cmdSave.Enabled = True
     End Sub
 

@@ -16,9 +16,8 @@ Partial Public Class frmMain
             MessageBox.Show("Tranferring screenplays to and from your iPhone requires the full version of RensaVan. You can purchase it at www.valderex.com.", "Download from iPhone", MessageBoxButtons.OK)
             Exit Sub
         End If
-        ' Built once before the loop, so every screenplay in the reply is added into this same
-        ' DataSet and its tables.
-        Dim ds As DataSet = GetEmptyScreenPlay()
+        ' Built anew for each screenplay in the reply, so each file holds only its own rows.
+        Dim ds As DataSet
         Dim dtSS As DataTable
         Dim dtP As DataTable
         Dim dtScreenplay As DataTable
@@ -130,6 +129,7 @@ Partial Public Class frmMain
             ' z holds the still-encoded body of the current screenplay. It is refilled at the end
             ' of each pass from what remains of the reply, and an empty value ends the loop.
             While (z <> String.Empty)
+                ds = GetEmptyScreenPlay()
                 x = String.Empty
                 i = 0
                 ' Decodes z into x one character at a time. A "%" introduces a fixed five-digit

@@ -2750,12 +2750,12 @@ again:
         dtStcData = dsStcData.Tables("tblSceneCard")
 again:
         For Each dr In dtStcData.Rows
-            ' A row is removed when none of its six colour keys equals the chosen colour and it is
-            ' on the board.
-            If dr.Item("ColorKey") <> nColor And dr.Item("ColorKey2") <> nColor And _
+            ' A row is removed when none of its six colour keys equals the chosen colour, or when
+            ' it is in the litter box.
+            If (dr.Item("ColorKey") <> nColor And dr.Item("ColorKey2") <> nColor And _
                       dr.Item("ColorKey3") <> nColor And dr.Item("ColorKey4") <> nColor And _
-                      dr.Item("ColorKey5") <> nColor And dr.Item("ColorKey6") <> nColor And _
-                     dr.Item("OnBoard") = True Then
+                      dr.Item("ColorKey5") <> nColor And dr.Item("ColorKey6") <> nColor) Or _
+                     dr.Item("OnBoard") = False Then
                 dr.Delete()
                 GoTo again
             End If
@@ -2841,9 +2841,10 @@ again2:
             Me.SaveScreenPlay()
         End If
 
-        ' Setups whose card is in the litter box match no control and are skipped.
-        For Each dr In tblSceneSetupTable.Rows
-            If dr.Item("ScenePayOffID") Is DBNull.Value Then
+        ' Setups whose card is in the litter box match no control and are skipped. The scan runs
+        ' over a copy of the rows, because the dialog adds and deletes rows of the table.
+        For Each dr In tblSceneSetupTable.Select()
+            If dr.RowState <> DataRowState.Deleted AndAlso dr.Item("ScenePayOffID") Is DBNull.Value Then
                 For Each ctlMovieBoard In Me.Controls
                     If TypeOf ctlMovieBoard Is SceneCard Then
                         If CType(ctlMovieBoard, SceneCard).SceneCardID = dr.Item("SceneCardID") Then
@@ -2882,8 +2883,10 @@ again2:
         End If
 
         ' For each payoff, the inner loop looks for any setup whose ScenePayOffID matches. Null
-        ' IDs are skipped without comparing.
-        For Each dr In tblScenePayoffTable.Rows
+        ' IDs are skipped without comparing. The scan runs over a copy of the payoff rows, because
+        ' the dialog adds and deletes rows of the table.
+        For Each dr In tblScenePayoffTable.Select()
+            If dr.RowState = DataRowState.Deleted Then Continue For
             bFound = False
             For Each rSceneSetup In tblSceneSetupTable.Rows
                 If rSceneSetup.Item("ScenePayOffID") Is DBNull.Value Then

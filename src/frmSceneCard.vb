@@ -11,7 +11,7 @@ Public Class frmSceneCard
     ''' </summary>
     Private Sub frmSceneCard_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ToolKitNET.SavePreferences(Me, My.User.Name)
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Me.DialogResult = Windows.Forms.DialogResult.None Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End If
     End Sub

@@ -195,7 +195,7 @@ Public Class frmSetupPayoff
         ' given to the items in the designer.
         mnuSetupEdit = sender.items("mnuSetupEdit")
         mnuSetupDelete = sender.items("mnuSetupDelete")
-        mnuSetupGotoPayoff = sender.items("mnuSetupGoToPayoff")
+        mnuSetupGotoPayoff = sender.items("mnuSetupGotoPayoff")
         mnuSetupSelectPayoff = sender.items("mnuSetupSelectPayoff")
         mnuSetupDelete = sender.items("mnuSetupDelete")
         Dim mnuUnlink As ToolStripMenuItem = sender.items("mnuUnlinkPayoffScene")
@@ -519,7 +519,7 @@ Public Class frmSetupPayoff
         Dim mnuPayoffDelete2 As ToolStripMenuItem
         mnuPayoffEdit = sender.items("mnuPayoffEdit")
         mnuPayoffDelete = sender.items("mnuPayoffDelete")
-        mnuPayoffGotoSetup = sender.items("mnuPayoffGoToSetup")
+        mnuPayoffGotoSetup = sender.items("mnuPayoffGotoSetup")
         mnuPayoffDelete2 = sender.items("mnuPayoffDelete")
         Dim mnuUnlink As ToolStripMenuItem = sender.items("mnuUnlinkSetupScene")
 

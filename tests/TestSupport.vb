@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Linq
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -12,6 +13,41 @@ Public Module TestSupport
             Return MovieBoard.My.MyProject.Forms.frmMain
         End Get
     End Property
+
+    Private mUi As Control
+
+    ''' <summary>
+    ''' Runs the action on the one thread that owns every form of the tests, with its own message
+    ''' loop, and rethrows what it throws; a dialog left open fails the test after a minute.
+    ''' </summary>
+    Public Sub OnUi(ByVal act As Action)
+        If mUi Is Nothing Then
+            Dim ready As New Threading.ManualResetEvent(False)
+            Dim t As New Threading.Thread(Sub()
+                                              mUi = New Control
+                                              mUi.CreateControl()
+                                              ready.Set()
+                                              Application.Run()
+                                          End Sub)
+            t.SetApartmentState(Threading.ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            ready.WaitOne()
+        End If
+        Dim err As Exception = Nothing
+        Dim result = mUi.BeginInvoke(Sub()
+                                         Try
+                                             act()
+                                         Catch ex As Exception
+                                             err = ex
+                                         End Try
+                                         For Each oBoard In Application.OpenForms.OfType(Of MovieBoard.frmMovieBoard).ToList
+                                             CloseBoard(oBoard, "No")
+                                         Next
+                                     End Sub)
+        Assert.True(result.AsyncWaitHandle.WaitOne(60000), "The program was still busy after a minute.")
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
 
     ''' <summary>Calls a member by name, private or not, and rethrows what it throws.</summary>
     Public Function Run(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
@@ -41,10 +77,60 @@ Public Module TestSupport
         MovieBoard.RensaVanMain.gsSTCDatabaseFile = sFolder & MovieBoard.Constants.STCDatabaseName
         MovieBoard.RensaVanMain.gbDemo = True
         MovieBoard.RensaVanMain.gbAutoTips = False
+        ' The main window is open, as in the program, without running its start-up.
+        If Not Main.Visible Then
+            Dim oLoad = GetType(Form).GetEvent("Load")
+            oLoad.RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, "frmMain_Load"))
+            Main.Show()
+        End If
         Run(Main, "LoadDatabase")
+        MovieBoard.RensaVanMain.gsAutoSaveInterval = MovieBoard.RensaVanMain.GetValueForProperty("AutoSaveInterval")
         Run(Main, "FillList")
         Return sFolder
     End Function
+
+    ''' <summary>
+    ''' Makes a new screenplay through File > New, answering its title, beat sheet and tip
+    ''' dialogs, and returns its board.
+    ''' </summary>
+    Public Function NewScreenplay(ByVal sTitle As String) As MovieBoard.frmMovieBoard
+        Using d As New DialogDriver
+            d.On(Of MovieBoard.frmTitleLogLine)(Sub(f)
+                                                    f.txtTitle.Text = sTitle
+                                                    f.txtLogLine.Text = "A thief must steal back her own past."
+                                                    f.cmdSave.PerformClick()
+                                                End Sub)
+            d.On(Of MovieBoard.frmBeatSheet)(Sub(f)
+                                                 f.cmbGenre.SelectedIndex = 0
+                                                 For i As Integer = 1 To 15
+                                                     f.Controls("txtBeat" & i).Text = "Beat " & i
+                                                 Next
+                                                 f.cmdSave.PerformClick()
+                                             End Sub)
+            d.On(Of MovieBoard.frmHelp)(Sub(f) f.cmdOK.PerformClick())
+            Run(Main, "mnuFNewScreenPlay_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, d.Pending)
+        End Using
+        Return Application.OpenForms.OfType(Of MovieBoard.frmMovieBoard).Last
+    End Function
+
+    ''' <summary>
+    ''' Closes a board, answering its question about unsaved changes, if it asks, with the
+    ''' button given.
+    ''' </summary>
+    Public Sub CloseBoard(ByVal oBoard As Form, Optional ByVal sAnswer As String = "Yes")
+        Using d As New DialogDriver
+            d.Answer(sAnswer)
+            oBoard.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Selects the screenplay with this title in the main window's list.</summary>
+    Public Sub SelectScreenplay(ByVal sTitle As String)
+        For Each item As ListViewItem In Main.lsvScreenplays.Items
+            item.Selected = (item.Text = sTitle)
+        Next
+    End Sub
 End Module
 
 ''' <summary>
