@@ -65,7 +65,7 @@ Partial Public Class frmMain
         dlg = Nothing
 
         Try
-            ' Takes the file name after the last backslash and cuts it at the first dot, so
+            ' Takes the file name after the last backslash or slash and cuts it at the first dot, so
             ' "my.draft.fdx" gives the title "my". A name with no dot makes Substring throw, and
             ' the Catch reports it.
             Dim strScriptName As String = strFileToImport.Substring(strFileToImport.LastIndexOfAny("\/".ToCharArray) + 1)

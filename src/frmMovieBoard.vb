@@ -2842,9 +2842,10 @@ again2:
         End If
 
         ' Setups whose card is in the litter box match no control and are skipped. The scan runs
-        ' over a copy of the rows, because the dialog adds and deletes rows of the table.
+        ' over a copy of the rows, because the dialog adds and deletes rows of the table; a row
+        ' deleted there is Deleted, or Detached if it was added since the last AcceptChanges.
         For Each dr In tblSceneSetupTable.Select()
-            If dr.RowState <> DataRowState.Deleted AndAlso dr.Item("ScenePayOffID") Is DBNull.Value Then
+            If dr.RowState <> DataRowState.Deleted AndAlso dr.RowState <> DataRowState.Detached AndAlso dr.Item("ScenePayOffID") Is DBNull.Value Then
                 For Each ctlMovieBoard In Me.Controls
                     If TypeOf ctlMovieBoard Is SceneCard Then
                         If CType(ctlMovieBoard, SceneCard).SceneCardID = dr.Item("SceneCardID") Then
@@ -2854,6 +2855,8 @@ again2:
                             ' rows from looking unlinked only if the scan reaches them after the
                             ' change.
                             SceneCardSetupPayoff(dr.Item("SceneCardID"), bChangedSceneCart)
+                            ' Only one card carries the ID, and the dialog may have deleted dr.
+                            Exit For
                         End If
                     End If
                 Next
@@ -2884,9 +2887,9 @@ again2:
 
         ' For each payoff, the inner loop looks for any setup whose ScenePayOffID matches. Null
         ' IDs are skipped without comparing. The scan runs over a copy of the payoff rows, because
-        ' the dialog adds and deletes rows of the table.
+        ' the dialog adds and deletes rows of the table; deleted rows are Deleted or Detached.
         For Each dr In tblScenePayoffTable.Select()
-            If dr.RowState = DataRowState.Deleted Then Continue For
+            If dr.RowState = DataRowState.Deleted Or dr.RowState = DataRowState.Detached Then Continue For
             bFound = False
             For Each rSceneSetup In tblSceneSetupTable.Rows
                 If rSceneSetup.Item("ScenePayOffID") Is DBNull.Value Then
@@ -2904,6 +2907,8 @@ again2:
                             ctlMovieBoard.Select()
                             DirectCast(ctlMovieBoard, SceneCard).txtSceneHeading.Focus()
                             SceneCardSetupPayoff(dr.Item("SceneCardID"), bChangedSceneCart)
+                            ' Only one card carries the ID, and the dialog may have deleted dr.
+                            Exit For
                         End If
                     End If
                 Next

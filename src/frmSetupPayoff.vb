@@ -165,15 +165,16 @@ Public Class frmSetupPayoff
     End Sub
 
     ''' <summary>
-    ''' Takes the linked scene card ID from hidden column 4 and hides the form instead of closing
-    ''' it, so GoToSceneID stays readable. A 0 in that column means no link, and nothing happens.
+    ''' Takes the linked scene card ID from hidden column 4 and ends the dialog, which hides the
+    ''' form without closing it, so GoToSceneID stays readable. A 0 in that column means no link,
+    ''' and nothing happens.
     ''' </summary>
     Private Sub mnuSetupGotoPayoff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSGoToPayoff.Click, mnuSetupGotoPayoff.Click
         With Me.lsvSetups
             If .SelectedItems.Count = 1 Then
                 If CInt(.SelectedItems.Item(0).SubItems(4).Text) > 0 Then
                     mnGoToSceneCardID = CInt(.SelectedItems.Item(0).SubItems(4).Text)
-                    Me.Hide()
+                    Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             End If
         End With
@@ -502,7 +503,7 @@ Public Class frmSetupPayoff
         If Me.lsvPayoffs.SelectedItems.Count = 1 Then
             If CInt(lsvPayoffs.SelectedItems(0).SubItems(4).Text) > 0 Then
                 mnGoToSceneCardID = CInt(Me.lsvPayoffs.SelectedItems(0).SubItems(4).Text)
-                Me.Hide()
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
             End If
         End If
 
@@ -596,11 +597,11 @@ Public Class frmSetupPayoff
     End Sub
 
     ''' <summary>
-    ''' Hides rather than closes, so the instance and its result properties stay readable. Hiding
-    ''' does not raise FormClosing, so SavePreferences does not run here.
+    ''' Ends the dialog, which hides rather than closes it, so the instance and its result
+    ''' properties stay readable. Under Mono a dialog ended by Hide() leaves the board disabled.
     ''' </summary>
     Private Sub cmdDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDone.Click
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     ''' <summary>
