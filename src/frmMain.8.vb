@@ -422,7 +422,7 @@ Partial Public Class frmMain
                     attrib = Nothing
 
                     Dim sceneInfo As Xml.XmlElement = stcDocument.CreateElement("Text")
-                    sceneInfo.InnerText = CStr(scene("Heading"))
+                    sceneInfo.InnerText = scene("Heading").ToString
 
                     Dim sceneProperties As Xml.XmlElement = stcDocument.CreateElement("SceneProperties")
                     attrib = stcDocument.CreateAttribute("Page")

@@ -192,3 +192,40 @@ Public Class DialogDriver
         mTimer.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' Answers the file dialogs and input boxes that Mono shows as forms of its own: a file dialog is
+''' a CommonDialog.DialogForm, an input box a plain Form.
+''' </summary>
+Partial Public Class DialogDriver
+    ''' <summary>Types this path into the next file dialog and clicks its Open or Save button.</summary>
+    Public Function AnswerFile(ByVal sPath As String) As DialogDriver
+        Dim tDialogForm As Type = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
+        mSteps.Enqueue(New KeyValuePair(Of Type, Action(Of Form))(tDialogForm, Sub(f)
+                                                                                   Dim oDialog As Object = Field(f, "owner")
+                                                                                   Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+                                                                                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(oDialog), ComboBox).Text = sPath
+                                                                                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(oDialog), Button).PerformClick()
+                                                                               End Sub))
+        Return Me
+    End Function
+
+    ''' <summary>
+    ''' Types this text into the next input box and clicks OK (or Cancel when sText is Nothing).
+    ''' The forms open now are passed over, as the input box is a plain Form.
+    ''' </summary>
+    Public Function AnswerInput(ByVal sText As String) As DialogDriver
+        For Each f As Form In Application.OpenForms
+            mDone.Add(f)
+        Next
+        mSteps.Enqueue(New KeyValuePair(Of Type, Action(Of Form))(GetType(Form), Sub(f)
+                                                                                     If sText Is Nothing Then
+                                                                                         CType(f.CancelButton, Button).PerformClick()
+                                                                                     Else
+                                                                                         f.Controls.OfType(Of TextBox).Single.Text = sText
+                                                                                         CType(f.AcceptButton, Button).PerformClick()
+                                                                                     End If
+                                                                                 End Sub))
+        Return Me
+    End Function
+End Class
