@@ -54,8 +54,8 @@ Public Class frmBeatSheet
         ' Runs before any prompt, so window preferences are saved even when the close is then
         ' cancelled.
         ToolKitNET.SavePreferences(Me, My.User.Name)
-        ' Under Mono, OK set by Save also arrives here as a user close.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then Exit Sub
+        ' Under Mono, OK set by Save in a modal session also arrives here as a user close.
+        If mbOpenedModal And Me.DialogResult = Windows.Forms.DialogResult.OK Then Exit Sub
         ' Only user closes are prompted; any other close reason skips every branch and the form
         ' closes with unsaved edits left unwritten.
         If mbIChanged And e.CloseReason = CloseReason.UserClosing Then

@@ -68,7 +68,7 @@ Partial Public Class frmMain
         oBoard = OpenBoard(nScreenPlayID)
         If oBoard IsNot Nothing Then
             oBoard.Close()
-            If Not oBoard.IsDisposed Then Exit Sub
+            If oBoard.Visible Then Exit Sub
         End If
         For Each dr As DataRow In dbApplication.Tables("tblScreenPlay").Select("ScreenPlayID = " & nScreenPlayID)
             dbApplication.Tables("tblScreenPlay").Rows.Remove(dr)
@@ -106,7 +106,7 @@ Partial Public Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         For Each oBoard As frmMovieBoard In Application.OpenForms.OfType(Of frmMovieBoard).ToList
             oBoard.Close()
-            If Not oBoard.IsDisposed Then
+            If oBoard.Visible Then
                 e.Cancel = True
                 Exit Sub
             End If

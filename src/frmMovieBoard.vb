@@ -1481,6 +1481,7 @@ again2:
                 ' later prompts are cancelled.
                 Call RensaVanMain.WriteScreenPlay(mdsScreenPlay)
                 mnScreenPlayID = counter
+                frmTitleAndLogLine.ScreenPlayID = mnScreenPlayID
                 ' Every frmMain open refreshes its list so the new title appears.
                 For Each frm In Application.OpenForms
                     If TypeOf frm Is frmMain Then

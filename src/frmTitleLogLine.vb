@@ -123,8 +123,8 @@ Public Class frmTitleLogLine
 
         ' Preferences are saved on every close, including a close the user cancels below.
         SavePreferences(Me, My.User.Name)
-        ' Under Mono, OK set by Save also arrives here as a user close.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then Exit Sub
+        ' Under Mono, OK set by Save in a modal session also arrives here as a user close.
+        If mbOpenedModal And Me.DialogResult = Windows.Forms.DialogResult.OK Then Exit Sub
 
         If (mbIChanged = True And e.CloseReason = CloseReason.UserClosing) Then
             ' changed don't save previous values
