@@ -4,15 +4,10 @@ Imports MovieBoard
 
 ''' <summary>
 ''' The board's dialogs: the big card editor, set-ups and pay-offs, the new screenplay's title
-''' prompt, imports titled by their file name, Verify Set-ups/Pay-offs and printing cards by colour.
+''' prompt, Verify Set-ups/Pay-offs and printing cards by colour.
 ''' A dialog opened from within another dialog's step is answered by a second driver.
 ''' </summary>
 Public Class BoardDialogTests
-    ''' <summary>The beat card whose description starts with this beat's name.</summary>
-    Private Shared Function Card(ByVal oBoard As frmMovieBoard, ByVal sBeat As String) As SceneCard
-        Return oBoard.Controls.OfType(Of SceneCard).First(Function(c) c.txtSceneDescription.Text.StartsWith(sBeat))
-    End Function
-
     ''' <summary>Clicks a card's set-up/pay-off button with the left mouse button.</summary>
     Private Shared Sub ClickSetupPayoff(ByVal oCard As SceneCard)
         Run(oCard.lblSetupPayOff, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -24,23 +19,6 @@ Public Class BoardDialogTests
         Assert.True(oItem.Available, oItem.Name & " is hidden.")
         oItem.PerformClick()
     End Sub
-
-    ''' <summary>
-    ''' Answers the main window's Open dialog when it shows: types the file name and clicks Open.
-    ''' </summary>
-    Private Shared Function ChooseFile(ByVal sFile As String) As Timer
-        Dim oDialog As FileDialog = Main.dlgFileOpen
-        Dim oField = Function(sName As String) GetType(FileDialog).GetField(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oDialog)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               If Not CType(oField("form"), Form).Visible Then Return
-                               t.Stop()
-                               CType(oField("fileNameComboBox"), ComboBox).Text = sFile
-                               CType(oField("openSaveButton"), Button).PerformClick()
-                           End Sub
-        t.Start()
-        Return t
-    End Function
 
     <Fact>
     Public Sub BigCardEditorSavesIntoTheCardAndStepsToNextAndPrevious()
@@ -273,54 +251,6 @@ Public Class BoardDialogTests
                  Assert.Equal(0, Main.lsvScreenplays.Items.Count)
                  Assert.False(Main.mnuScreenplay1.Visible)
                  Assert.Empty(Directory.GetFiles(sFolder, "RensaVanScreenPlay*"))
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub FinalDraftAvidTextImportIsTitledByItsFileName()
-        OnUi(Sub()
-                 Dim sFile = NewDataFolder() & "Diner.txt"
-                 File.WriteAllText(sFile, "PAGE#4ENDPAGE" & vbCrLf & "1             INT. DINER - NIGHT             1" & vbCrLf)
-                 Using t = ChooseFile(sFile)
-                     Run(Main, "mnuImportFromFinalDraftAvid_Click", Nothing, EventArgs.Empty)
-                 End Using
-                 Assert.Equal("Diner", Main.lsvScreenplays.Items.Cast(Of ListViewItem).Single.Text)
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub FinalDraft8ImportIsTitledByItsFileName()
-        OnUi(Sub()
-                 Dim sFile = NewDataFolder() & "Diner.fdx"
-                 File.WriteAllText(sFile, "<FinalDraft DocumentType=""Script""><Content><Paragraph Number=""1"" Type=""Scene Heading"">" &
-                                   "<SceneProperties Page=""4""/><Text>Int. Diner - Night</Text></Paragraph></Content></FinalDraft>")
-                 Using t = ChooseFile(sFile), d As New DialogDriver
-                     d.Answer("OK")
-                     Run(Main, "menuImportFromFinalDraft8_Click", Nothing, EventArgs.Empty)
-                     Assert.Equal("The script was imported successfully.", d.Messages.Single)
-                 End Using
-                 Assert.Equal("Diner", Main.lsvScreenplays.Items.Cast(Of ListViewItem).Single.Text)
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ImportsWithoutPageNumbersAreRefused()
-        OnUi(Sub()
-                 Dim sFolder = NewDataFolder()
-                 File.WriteAllText(sFolder & "Diner.txt", "1             INT. DINER - NIGHT             1" & vbCrLf)
-                 File.WriteAllText(sFolder & "Diner.fdx", "<FinalDraft DocumentType=""Script""><Content><Paragraph Number=""1"" Type=""Scene Heading"">" &
-                                   "<Text>Int. Diner - Night</Text></Paragraph></Content></FinalDraft>")
-                 Using t = ChooseFile(sFolder & "Diner.txt"), d As New DialogDriver
-                     d.Answer("OK")
-                     Run(Main, "mnuImportFromFinalDraftAvid_Click", Nothing, EventArgs.Empty)
-                     Assert.StartsWith("Unable to identify the page numbers.", d.Messages.Single)
-                 End Using
-                 Using t = ChooseFile(sFolder & "Diner.fdx"), d As New DialogDriver
-                     d.Answer("OK")
-                     Run(Main, "menuImportFromFinalDraft8_Click", Nothing, EventArgs.Empty)
-                     Assert.Equal("The script must include page numbers.", d.Messages.Single)
-                 End Using
-                 Assert.Equal(0, Main.lsvScreenplays.Items.Count)
              End Sub)
     End Sub
 

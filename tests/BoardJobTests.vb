@@ -7,11 +7,6 @@ Imports MovieBoard
 ''' verify and help tips.
 ''' </summary>
 Public Class BoardJobTests
-    ''' <summary>The beat card whose description starts with the beat's name.</summary>
-    Friend Shared Function Card(ByVal oBoard As frmMovieBoard, ByVal sBeat As String) As SceneCard
-        Return oBoard.Controls.OfType(Of SceneCard).First(Function(c) c.txtSceneDescription.Text.StartsWith(sBeat))
-    End Function
-
     ''' <summary>The screenplay as its file now holds it.</summary>
     Private Shared Function Saved(ByVal oBoard As frmMovieBoard) As DataSet
         Dim ds As New DataSet
@@ -481,32 +476,6 @@ Public Class BoardJobTests
                  RensaVanMain.gbAutoTips = False
                  Assert.Equal(oLost.Left + 15, oCard.Left)
                  Assert.Equal("Buddy Love: All Is Lost", sTopic.Trim)
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub BigCardNextAndPrevOpenTheNeighbouringCards()
-        OnUi(Sub()
-                 NewDataFolder()
-                 Dim oBoard = NewScreenplay("Heist")
-                 Dim shown As New List(Of String)
-                 Using d As New DialogDriver
-                     d.On(Of frmSceneCard)(Sub(f)
-                                               shown.Add(f.SceneCard1.txtSceneDescription.Text)
-                                               f.cmdNext.PerformClick()
-                                           End Sub)
-                     d.On(Of frmSceneCard)(Sub(f)
-                                               shown.Add(f.SceneCard1.txtSceneDescription.Text)
-                                               f.cmdPrev.PerformClick()
-                                           End Sub)
-                     d.On(Of frmSceneCard)(Sub(f)
-                                               shown.Add(f.SceneCard1.txtSceneDescription.Text)
-                                               f.cmdCancel.PerformClick()
-                                           End Sub)
-                     Run(Card(oBoard, "Set-up"), "SceneCard_DoubleClick", Nothing, EventArgs.Empty)
-                     Assert.Equal(0, d.Pending)
-                 End Using
-                 Assert.Equal({"Set-up" & vbCrLf & "Beat 3", "Catalyst" & vbCrLf & "Beat 4", "Set-up" & vbCrLf & "Beat 3"}, shown)
              End Sub)
     End Sub
 

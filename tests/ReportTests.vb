@@ -40,9 +40,9 @@ Public Class ReportTests
         OnUi(Sub()
                  NewDataFolder()
                  Dim oBoard = NewScreenplay("Heist")
-                 Dim nOpening = BoardJobTests.Card(oBoard, "Opening Image").SceneCardID
+                 Dim nOpening = Card(oBoard, "Opening Image").SceneCardID
                  Dim t = oBoard.mdsScreenPlay.Tables("tblSceneCard")
-                 t.Select("SceneCardID = " & BoardJobTests.Card(oBoard, "Debate").SceneCardID).Single()("OnBoard") = False
+                 t.Select("SceneCardID = " & Card(oBoard, "Debate").SceneCardID).Single()("OnBoard") = False
                  Dim rSetup = oBoard.mdsScreenPlay.Tables("tblSceneSetup").NewRow
                  rSetup("SceneSetupID") = 1
                  rSetup("SceneCardID") = nOpening

@@ -125,6 +125,11 @@ Public Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>The beat card whose description starts with this beat's name.</summary>
+    Public Function Card(ByVal oBoard As MovieBoard.frmMovieBoard, ByVal sBeat As String) As MovieBoard.SceneCard
+        Return oBoard.Controls.OfType(Of MovieBoard.SceneCard).First(Function(c) c.txtSceneDescription.Text.StartsWith(sBeat))
+    End Function
+
     ''' <summary>Selects the screenplay with this title in the main window's list.</summary>
     Public Sub SelectScreenplay(ByVal sTitle As String)
         For Each item As ListViewItem In Main.lsvScreenplays.Items
