@@ -778,7 +778,7 @@ Public Class SceneCard
             Dim frm As frmMovieBoard = Me.ParentForm
             frm.BringSceneToFront()
             Me.BackColor = System.Drawing.Color.Silver
-            Me.Select()
+            If Not Me.ContainsFocus Then Me.Select()
             frm.scLastActive = Me
 
             frm = Nothing

@@ -407,7 +407,7 @@ Partial Public Class frmMain
 
             If sScript.Trim.Length > 0 Then
                 Dim sScriptLines() As String
-                sScriptLines = sScript.Split(vbCr)
+                sScriptLines = sScript.Split(ControlChars.Cr, ControlChars.Lf)
                 Dim sScriptLine As String
 
                 For Each sScriptLine In sScriptLines

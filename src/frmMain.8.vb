@@ -135,11 +135,10 @@ Partial Public Class frmMain
                     ' A blank or whitespace-only script writes no records after the heading.
                     Dim checktext As String = CStr(scene("Script"))
                     If checktext.Trim.Length > 0 Then
-                        ' Splitting on carriage return alone means text stored with CR LF pairs
-                        ' leaves a leading line feed on every piece after the first. For example,
-                        ' "\t\tBOB" CR LF "\tHello." splits into "\t\tBOB" and LF "\tHello.", and
-                        ' the line-feed loop below turns the second into "\tHello.".
-                        text = checktext.Split(ControlChars.Cr)
+                        ' Lines end in CR LF (imported) or LF alone (typed under Mono); splitting on
+                        ' either character gives "\t\tBOB" and "\tHello." from both, with an empty
+                        ' piece between the two characters of a CR LF pair.
+                        text = checktext.Split(ControlChars.Cr, ControlChars.Lf)
                         For Each t In text
                             ' Empty or whitespace-only pieces are dropped, so blank lines between
                             ' paragraphs produce no records.
@@ -517,7 +516,7 @@ Partial Public Class frmMain
                     Dim checktext As String = CStr(scene("Script"))
 
                     If checktext.Trim.Length > 0 Then
-                        text = checktext.Split(ControlChars.Cr)
+                        text = checktext.Split(ControlChars.Cr, ControlChars.Lf)
                         For Each t In text
                             If t.Trim.Length > 0 Then
                                 'Trim beginning line feeds

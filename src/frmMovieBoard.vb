@@ -22,6 +22,9 @@ Public Class frmMovieBoard
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Mono's font metrics differ from the AutoScaleBaseSize the form was designed with, and it
+        ' would scale the board and its cards each time it is shown; it stays at its design size.
+        Me.AutoScaleMode = AutoScaleMode.None
     End Sub
 
     ''' <summary>

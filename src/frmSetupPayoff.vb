@@ -161,6 +161,7 @@ Public Class frmSetupPayoff
                 currentSetupItem.ForeColor = Color.Red
             End If
         End With
+        dlgAddSetupPayoff.Dispose()
         mnActionTaken = ActionTaken.SetupPayOffChanged
     End Sub
 
@@ -322,6 +323,7 @@ Public Class frmSetupPayoff
             currentSetupItem.SubItems(4).Text = .Item(0).SubItems(3).Text
         End With
 
+        dlgAddSetupPayoff.Dispose()
         mnActionTaken = ActionTaken.SetupPayOffChanged
     End Sub
 
@@ -397,6 +399,7 @@ Public Class frmSetupPayoff
             End If
         End With
 
+        dlgAddSetupPayoff.Dispose()
         mnActionTaken = ActionTaken.SetupPayOffChanged
     End Sub
 
@@ -492,6 +495,7 @@ Public Class frmSetupPayoff
             End If
         End With
 
+        dlgAddSetupPayoff.Dispose()
         mnActionTaken = ActionTaken.SetupPayOffChanged
     End Sub
 
@@ -667,6 +671,7 @@ Public Class frmSetupPayoff
                 End If
             End With
 
+            dlgAddSetupPayoff.Dispose()
             mnActionTaken = ActionTaken.SetupPayOffChanged
         End If
     End Sub

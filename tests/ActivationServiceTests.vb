@@ -155,7 +155,10 @@ Public Class ActivationServiceTests
                  NewDataFolder()
                  RensaVanMain.gbDemo = False
                  RensaVanMain.SetValueForProperty("SerialNumber", "TEST-SERIAL")
-                 CloseBoard(NewScreenplay("Heist"))
+                 Dim oBoard = NewScreenplay("Heist")
+                 ' A script typed under Mono breaks its lines with LF alone.
+                 Card(oBoard, "Catalyst").txtScript.Text = vbTab & vbTab & "BOB" & vbLf & vbTab & "Hello."
+                 CloseBoard(oBoard)
                  SelectScreenplay("Heist")
                  Using d As New DialogDriver
                      d.Answer("OK")
@@ -165,6 +168,7 @@ Public Class ActivationServiceTests
                  Dim sUploaded = File.ReadAllText(Directory.GetFiles(Path.Combine(mServer.Folder, "TEST-SERIAL", "uploaded")).Single)
                  Assert.Contains("<TITLE>Heist</TITLE>", sUploaded)
                  Assert.Equal(15, sUploaded.Split({"<SCENECARD>"}, StringSplitOptions.None).Length - 1)
+                 Assert.Matches("<SCRIPT>-BOB\s+--Hello\.\s+</SCRIPT>", sUploaded)
              End Sub)
     End Sub
 

@@ -202,6 +202,36 @@ Public Class BoardDialogTests
     End Sub
 
     <Fact>
+    Public Sub SetupDialogIsDisposedAndLeavesNothingForTheFinalizer()
+        Dim oDialog As frmAddSetupPayoff = Nothing
+        OnUi(Sub()
+                 NewDataFolder()
+                 Dim oBoard = NewScreenplay("Heist")
+                 Using dWindow As New DialogDriver, dAsk As New DialogDriver, dMessage As New DialogDriver
+                     dWindow.On(Of frmSetupPayoff)(Sub(f)
+                                                       f.mnuSAddSetup.PerformClick()
+                                                       f.cmdDone.PerformClick()
+                                                   End Sub)
+                     ' The check message makes the dialog the owner of a message box.
+                     dAsk.On(Of frmAddSetupPayoff)(Sub(f)
+                                                       oDialog = f
+                                                       f.cmdSave.PerformClick()
+                                                       f.txtDescription.Text = "The gun in the drawer"
+                                                       f.cmdSave.PerformClick()
+                                                   End Sub)
+                     dMessage.Answer("OK")
+                     ClickSetupPayoff(Card(oBoard, "Catalyst"))
+                 End Using
+             End Sub)
+        ' Left undisposed, Mono's finalizer would lay the dialog out again when it lets go of its
+        ' message box, with fonts that may already be finalized, and end the program.
+        Assert.True(oDialog.IsDisposed)
+        oDialog = Nothing
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+    <Fact>
     Public Sub SetupDialogAsksForADescriptionAndAPayoffBeforeSaving()
         OnUi(Sub()
                  NewDataFolder()

@@ -85,6 +85,35 @@ Public Class BoardJobTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks into a box and types as the keyboard does: each key comes to the box as a character
+    ''' message.
+    ''' </summary>
+    Private Shared Sub TypeInto(ByVal oBox As TextBox, ByVal sKeys As String)
+        oBox.Focus()
+        Run(oBox, "OnClick", EventArgs.Empty)
+        For Each c As Char In sKeys
+            Run(oBox, "WndProc", Message.Create(oBox.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub KeysTypedIntoACardOnTheBoardLandAsTyped()
+        OnUi(Sub()
+                 NewDataFolder()
+                 Dim oBoard = NewScreenplay("Heist")
+                 Dim oCard = Card(oBoard, "Catalyst")
+                 TypeInto(oCard.txtSceneHeading, "int. cabin")
+                 TypeInto(oCard.txtConflict, "Guard blocks her")
+                 ' Left empty, a box takes its placeholder back.
+                 oCard.txtEmotionalChange.Focus()
+                 oCard.txtConflict.Focus()
+                 Assert.Equal("INT. CABIN", oCard.txtSceneHeading.Text)
+                 Assert.Equal("Guard blocks her", oCard.txtConflict.Text)
+                 Assert.Equal("Emotional Change", oCard.txtEmotionalChange.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub ColourStripTakesTheLegendColourPicked()
         OnUi(Sub()
@@ -326,6 +355,26 @@ Public Class BoardJobTests
                  Dim t = Saved(oBoard).Tables("tblSceneCard")
                  Assert.Equal(oCard.SceneCardID, CInt(t.Rows(1)("SceneCardID")))
                  Assert.Equal(2, CInt(t.Rows(1)("PageNumber")))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BoardReopensAtTheSizeAndCardPlacesItWasSavedWith()
+        OnUi(Sub()
+                 NewDataFolder()
+                 Dim oBoard = NewScreenplay("Heist")
+                 Dim nWidth = oBoard.Width
+                 Dim seen As New List(Of String)
+                 For i As Integer = 1 To 2
+                     Card(oBoard, "Catalyst").txtConflict.Text = "Alarm trips " & i
+                     CloseBoard(oBoard)
+                     SelectScreenplay("Heist")
+                     Run(Main.lsvScreenplays, "OnDoubleClick", EventArgs.Empty)
+                     oBoard = Application.OpenForms.OfType(Of frmMovieBoard).Single
+                     Assert.Equal(nWidth, oBoard.Width)
+                     seen.Add(String.Join(" ", oBoard.Controls.OfType(Of SceneCard).Select(Function(c) c.Bounds.ToString)))
+                 Next
+                 Assert.Equal(seen(0), seen(1))
              End Sub)
     End Sub
 

@@ -178,6 +178,24 @@ Public Class ListJobTests
     End Sub
 
     <Fact>
+    Public Sub ScriptTypedWithLineFeedsExportsItsCueAndDialogueAsSeparateRecords()
+        OnUi(Sub()
+                 Dim sFolder = NewDataFolder()
+                 Dim ds = MakeScreenplay("Heist")
+                 ' A line break typed into a card under Mono is LF alone.
+                 ds.Tables("tblSceneCard").Rows(0)("Script") = vbTab & vbTab & "BOB" & vbLf & vbTab & "Hello."
+                 RensaVanMain.WriteScreenPlay(ds)
+                 RunWithFile("mnuExportToFinalDraft_Click", sFolder & "Heist.fcf")
+                 Dim s = Text.Encoding.ASCII.GetString(File.ReadAllBytes(sFolder & "Heist.fcf"))
+                 Assert.Contains(Chr(3) & "BOB" & vbCr & "FTXT" & Chr(0) & Chr(0) & Chr(0) & Chr(11) & Chr(0) & Chr(0) & Chr(0) & Chr(5) & "Hello." & vbCr, s)
+                 RunWithFile("menuExportToFinalDraft8_Click", sFolder & "Heist8.fdx")
+                 Dim fdx As New Xml.XmlDocument
+                 fdx.Load(sFolder & "Heist8.fdx")
+                 Assert.Equal({"Character:BOB", "Dialogue:Hello."}, fdx.SelectNodes("//Paragraph[@Type!='Scene Heading']").Cast(Of Xml.XmlElement).Select(Function(p) p.GetAttribute("Type") & ":" & p.InnerText))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Fdx8ExportedAndImportedGivesTheSameCards()
         OnUi(Sub()
                  Dim sFolder = NewDataFolder()
