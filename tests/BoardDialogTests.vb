@@ -203,8 +203,8 @@ Public Class BoardDialogTests
 
     <Fact>
     Public Sub SetupDialogIsDisposedAndLeavesNothingForTheFinalizer()
-        Dim oDialog As frmAddSetupPayoff = Nothing
         OnUi(Sub()
+                 Dim oDialog As frmAddSetupPayoff = Nothing
                  NewDataFolder()
                  Dim oBoard = NewScreenplay("Heist")
                  Using dWindow As New DialogDriver, dAsk As New DialogDriver, dMessage As New DialogDriver
@@ -222,13 +222,14 @@ Public Class BoardDialogTests
                      dMessage.Answer("OK")
                      ClickSetupPayoff(Card(oBoard, "Catalyst"))
                  End Using
+                 ' Left undisposed, Mono's finalizer would lay the dialog out again when it lets
+                 ' go of its message box, with fonts that may already be finalized, and end the
+                 ' program. The finalizers run while this thread, which owns the forms, waits.
+                 Assert.True(oDialog.IsDisposed)
+                 oDialog = Nothing
+                 GC.Collect()
+                 GC.WaitForPendingFinalizers()
              End Sub)
-        ' Left undisposed, Mono's finalizer would lay the dialog out again when it lets go of its
-        ' message box, with fonts that may already be finalized, and end the program.
-        Assert.True(oDialog.IsDisposed)
-        oDialog = Nothing
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     <Fact>
