@@ -118,6 +118,7 @@ Module RensaVanMain
                 End
             End If
         Catch e As Exception
+            cnMultiUser.Close()
             Return (False)
         End Try
 
@@ -442,6 +443,7 @@ Module RensaVanMain
         Dim streamWriter As New StreamWriter(sFileName)
         xmlSerialize.Serialize(streamWriter, ds)
         streamWriter.Close()
+        Return (True)
 
     End Function
 
@@ -574,7 +576,7 @@ Module RensaVanMain
     ''' <summary>
     ''' Returns the text between the first opening tag and the first closing tag of the given name.
     ''' For example, tag "a" in "&lt;a&gt;x&lt;/a&gt;" starts after index 0 plus the tag length of
-    ''' 3, and takes 4 minus 3 characters, which is "x". When the opening tag is absent, the result
+    ''' 3, and takes 4 minus 3 characters, which is "x". When either tag is absent, the result
     ''' is an empty string.
     ''' </summary>
     Public Function GetValueForTag(ByVal sTag As String, ByVal sString As String) As String
@@ -583,6 +585,7 @@ Module RensaVanMain
         GetValueForTag = String.Empty
 
         If sString.IndexOf(sBeginTag) < 0 Then Return String.Empty
+        If sString.IndexOf(sEndTag) < 0 Then Return String.Empty
 
         GetValueForTag = sString.Substring(Len(sBeginTag) + sString.IndexOf(sBeginTag), sString.IndexOf(sEndTag) - (Len(sBeginTag) + sString.IndexOf(sBeginTag)))
 
@@ -600,11 +603,11 @@ Module RensaVanMain
         While Len(sScript) > 0
             ' CRLF is tested first so that a Windows line break counts as one break, not as a CR
             ' line followed by an empty LF line.
-            If sScript.IndexOf(Chr(13) & Chr(10)) >= 0 Then
+            If sScript.IndexOf(Chr(13) & Chr(10)) >= 0 AndAlso sScript.IndexOf(Chr(13) & Chr(10)) = sScript.IndexOfAny(New Char() {Chr(13), Chr(10)}) Then
                 sLine = sScript.Substring(0, sScript.IndexOf(Chr(13) & Chr(10)))
                 sScript = sScript.Substring(Len(sLine) + 2)
-            ElseIf sScript.IndexOf(Chr(13)) >= 0 Then
-                sLine = sScript.Substring(0, sScript.IndexOf(Chr(13)))
+            ElseIf sScript.IndexOfAny(New Char() {Chr(13), Chr(10)}) >= 0 Then
+                sLine = sScript.Substring(0, sScript.IndexOfAny(New Char() {Chr(13), Chr(10)}))
                 sScript = sScript.Substring(Len(sLine) + 1)
             ElseIf sScript.IndexOf(Chr(10)) >= 0 Then
                 sLine = sScript.Substring(0, sScript.IndexOf(Chr(10)))
