@@ -522,8 +522,7 @@ Public Class SceneCard
                         ' The outer loop carries on with the new Left, so cards later in Controls
                         ' order can push it further still.
                         sc.Left = ctl.Left + 15
-                        ' SetPageNumber works from this card's own Top and Left, whatever card is
-                        ' passed.
+                        ' SetPageNumber works from the passed card's Top and Left.
                         SetPageNumber(sc)
 
                         Dim ctl2 As Control
@@ -548,11 +547,11 @@ Public Class SceneCard
         Next
 
         Dim frm As frmMovieBoard = Me.ParentForm
-        ' Every call, recursive ones included, reports this card to the board and marks it changed
-        ' if it is not already.
-        frm.SetSceneCardPosition(Me)
+        ' Every call, recursive ones included, reports the passed card to the board and marks it
+        ' changed if it is not already.
+        frm.SetSceneCardPosition(sc)
         frm = Nothing
-        If Not mbIChanged Then IChanged = True
+        If Not sc.mbIChanged Then sc.IChanged = True
     End Sub
 
     ''' <summary>
@@ -563,8 +562,8 @@ Public Class SceneCard
     ''' </summary>
     Private Sub SetPageNumber(ByVal sc As SceneCard)
         ' in SetPageNumber, set page
-        Dim iTop As Integer = Me.Top
-        Dim iLeft As Integer = Me.Left
+        Dim iTop As Integer = sc.Top
+        Dim iLeft As Integer = sc.Left
         Dim iSection As Integer
         Dim iPage As Integer
         Dim f As frmMovieBoard = Me.ParentForm
@@ -587,7 +586,7 @@ Public Class SceneCard
             iPage = (iLeft / ((f.Width - 9 - 184) / (f.Section4To - f.Section4From))) + f.Section4From
         End If
 
-        txtPage.Text = iPage.ToString
+        sc.txtPage.Text = iPage.ToString
     End Sub
 
 #End Region
@@ -833,8 +832,13 @@ Public Class SceneCard
                 While preWrap.Substring(i - 1, 1) <> " " And preWrap.Substring(i - 1, 1) <> "," And (i <> 1)
                     i -= 1
                 End While
-                sText = sText & sNotes.Substring(0, i - 1) & vbCrLf
-                sNotes = sNotes.Substring(i).Trim(" "c)
+                If preWrap.Substring(i - 1, 1) <> " " And preWrap.Substring(i - 1, 1) <> "," Then
+                    sText = sText & preWrap & vbCrLf
+                    sNotes = sNotes.Substring(50).Trim(" "c)
+                Else
+                    sText = sText & sNotes.Substring(0, i - 1) & vbCrLf
+                    sNotes = sNotes.Substring(i).Trim(" "c)
+                End If
             End While
 
         End If
@@ -1128,10 +1132,16 @@ Public Class SceneCard
             sc1 = Nothing
             f.ShowDialog()
 
-            ' Text comes back only when the embedded card was edited, and only text-box contents
-            ' are copied. This card's TextChanged handler then marks it dirty, since the embedded
+            ' Text and colours come back only when the embedded card was edited. This card's
+            ' TextChanged handler and Color setters then mark it dirty, since the embedded
             ' card cannot reach the board.
             If f.SceneCard1.IChanged Then
+                Me.Color = f.SceneCard1.Color
+                Me.Color2 = f.SceneCard1.Color2
+                Me.Color3 = f.SceneCard1.Color3
+                Me.Color4 = f.SceneCard1.Color4
+                Me.Color5 = f.SceneCard1.Color5
+                Me.Color6 = f.SceneCard1.Color6
                 For Each ctl In Me.Controls
                     If TypeOf ctl Is TextBox Then
                         ctl.Text = f.SceneCard1.Controls(ctl.Name).Text
@@ -1180,7 +1190,9 @@ Public Class SceneCard
                     sc.OpenBigSceneCard(False)
                 End If
             End If
-            If f.DialogResult = DialogResult.Cancel Then Return False
+            Dim bCancelled As Boolean = (f.DialogResult = DialogResult.Cancel)
+            f.Dispose()
+            If bCancelled Then Return False
         End If
 
         Return True
