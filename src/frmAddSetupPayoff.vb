@@ -97,10 +97,12 @@ Public Class frmAddSetupPayoff
                         Next
                         If blnFound = False Then
                             If Not rowScenePayoff("SceneCardID") Is System.DBNull.Value Then
-                                ' The loop stops with rowChild on the matching scene card; that
-                                ' card's heading and page number are used below.
-                                For Each rowChild In dtbSceneCards.Rows
-                                    If rowChild("SceneCardID") = rowScenePayoff("SceneCardID") Then
+                                ' The loop sets rowChild to the matching scene card, or leaves it
+                                ' Nothing; that card's heading and page number are used below.
+                                rowChild = Nothing
+                                For Each rowParent In dtbSceneCards.Rows
+                                    If rowParent("SceneCardID") = rowScenePayoff("SceneCardID") Then
+                                        rowChild = rowParent
                                         Exit For
                                     End If
                                 Next
@@ -127,8 +129,10 @@ Public Class frmAddSetupPayoff
                         ' Move through and add a list of those that are not paid off
                         If rowSceneSetup("ScenePayOffID") Is System.DBNull.Value Then
                             If Not rowSceneSetup("SceneCardID") Is System.DBNull.Value Then
-                                For Each rowChild In dtbSceneCards.Rows
-                                    If rowChild("SceneCardID") = rowSceneSetup("SceneCardID") Then
+                                rowChild = Nothing
+                                For Each rowParent In dtbSceneCards.Rows
+                                    If rowParent("SceneCardID") = rowSceneSetup("SceneCardID") Then
+                                        rowChild = rowParent
                                         Exit For
                                     End If
                                 Next
