@@ -245,6 +245,7 @@ ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim frmHelp As New frmHelp
         frmHelp.ShowHelp(sender.tag)
         frmHelp.ShowDialog()
+        frmHelp.Dispose()
         frmHelp = Nothing ' release the form from memory
     End Sub
 
@@ -267,6 +268,7 @@ ByVal e As System.EventArgs) Handles cmdSave.Click
                 frmHelp.ShowHelp(sGenre.ToUpper)
                 frmHelp.ShowDialog()
         End Select
+        frmHelp.Dispose()
         frmHelp = Nothing ' release the form from memory
     End Sub
 
@@ -316,6 +318,8 @@ ByVal e As System.EventArgs) Handles cmdSave.Click
         ' Modal, so the report and viewer are not dropped until the viewer is closed.
         rView.ShowDialog()
 
+        rView.Dispose()
+        rBeatSheet.Dispose()
         rBeatSheet = Nothing
         rView = Nothing
     End Sub

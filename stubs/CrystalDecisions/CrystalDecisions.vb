@@ -5,6 +5,8 @@
 Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class ReportDocument
+        Inherits System.ComponentModel.Component
+
         Private ReadOnly mSubreports As New Collections.Generic.Dictionary(Of String, ReportDocument)(StringComparer.OrdinalIgnoreCase)
 
         ''' <summary>The data the report was last given.</summary>
