@@ -94,7 +94,7 @@ Public Class frmHelp
       txtInfo.Height = pnl.Height
     End If
     ' When the text fits, it is clamped to the panel height and the bar is hidden; otherwise
-    ' Maximum is the overflow, with steps of a tenth (at least 1) and a quarter of it.
+    ' the reachable range is the overflow, with steps of a tenth (at least 1) and a quarter of it.
     If txtInfo.Height = pnl.Height Then
       vs.Visible = False
     Else
@@ -104,6 +104,8 @@ Public Class frmHelp
     vs.SmallChange = vs.Maximum \ 10
     If vs.SmallChange < 1 Then vs.SmallChange = 1
     vs.LargeChange = vs.Maximum / 4
+    If vs.LargeChange < 1 Then vs.LargeChange = 1
+    vs.Maximum = vs.Maximum + vs.LargeChange - 1
   End Sub
 
   Private Sub vs_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles vs.Scroll
@@ -139,6 +141,8 @@ Public Class frmHelp
     Catch ex As Exception
 
 
+    Finally
+      frmBrowse.Dispose()
     End Try
 
   End Sub
