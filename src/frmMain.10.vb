@@ -343,8 +343,11 @@ Partial Public Class frmMain
         xmlSer = New XmlSerializer(GetType(DataSet))
         sDB = RensaVanMain.GetDatabasePath & "RensaVanScreenPlay" & Me.lsvScreenplays.SelectedItems(0).Tag & ".stc"
         xmlR = New StreamReader(sDB)
-        ds = xmlSer.Deserialize(xmlR)
-        xmlR.Close()
+        Try
+            ds = xmlSer.Deserialize(xmlR)
+        Finally
+            xmlR.Close()
+        End Try
 
         'get screenplay info
         Dim tbl As DataTable = ds.Tables("tblScreenPlay")
@@ -403,7 +406,7 @@ Partial Public Class frmMain
             sUploadDocument &= "<NOTES>" & StripChar(13, drcard("Notes") & "") & "</NOTES>"
             sUploadDocument &= "<SCRIPT>"
 
-            Dim sScript As String = drcard("Script")
+            Dim sScript As String = drcard("Script") & ""
 
             If sScript.Trim.Length > 0 Then
                 Dim sScriptLines() As String
@@ -511,7 +514,15 @@ Partial Public Class frmMain
         statusForm.Refresh()
 
         Dim sReturnValue As String
-        sReturnValue = objActivation.UploadFromWindows(buffer, sParams)
+        Try
+            sReturnValue = objActivation.UploadFromWindows(buffer, sParams)
+        Catch ex As Exception
+            ioStream.Close()
+            ioStream.Dispose()
+            statusForm.Close()
+            MessageBox.Show("Unable to upload the screenplay at this time due to the following error: " & ex.Message, "Upload for iPhone", MessageBoxButtons.OK)
+            Return
+        End Try
 
         ioStream.Close()
         ioStream.Dispose()

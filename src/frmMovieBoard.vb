@@ -1599,8 +1599,11 @@ again2:
 
                 ' The deserialized DataSet replaces the empty one, so every later step works on
                 ' the file's tables.
-                mdsScreenPlay = x.Deserialize(reader)
-                reader.Close()
+                Try
+                    mdsScreenPlay = x.Deserialize(reader)
+                Finally
+                    reader.Close()
+                End Try
 
                 dt = mdsScreenPlay.Tables("tblScreenPlay")
                 bHasLoglineNoGenre = False
