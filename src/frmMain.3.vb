@@ -83,12 +83,12 @@ Partial Public Class frmMain
                             sKeycodeDatabasePath = .FileName
                             sKeycodeDatabasePath = sKeycodeDatabasePath.Substring(0, sKeycodeDatabasePath.LastIndexOfAny("\/".ToCharArray) + 1)
                             'copy application data
-                            My.Computer.FileSystem.CopyFile(sSave & "RensaVanApplicationData.stc", sKeycodeDatabasePath & "RensaVanApplicationData.stc")
+                            My.Computer.FileSystem.CopyFile(sSave & "RensaVanApplicationData.stc", sKeycodeDatabasePath & "RensaVanApplicationData.stc", True)
                             'copy screenplay files
                             Dim sScreenplayFile As String
                             For Each sScreenplayFile In My.Computer.FileSystem.GetFiles(sSave)
                                 If sScreenplayFile.ToUpper.IndexOf("RENSAVANSCREENPLAY") > 0 Then
-                                    My.Computer.FileSystem.CopyFile(sScreenplayFile, sKeycodeDatabasePath & sScreenplayFile.Substring(sScreenplayFile.LastIndexOfAny("\/".ToCharArray) + 1))
+                                    My.Computer.FileSystem.CopyFile(sScreenplayFile, sKeycodeDatabasePath & sScreenplayFile.Substring(sScreenplayFile.LastIndexOfAny("\/".ToCharArray) + 1), True)
                                 End If
                             Next
                             SaveSetting("RensaVan", "Settings", "DataPath", sKeycodeDatabasePath)
