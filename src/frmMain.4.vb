@@ -420,9 +420,11 @@ Partial Public Class frmMain
             ' XmlSerializer reads the whole DataSet back from the settings file and replaces
             ' dbApplication, so anything it held before is discarded.
             Dim sr As New StreamReader(gsSTCDatabaseFile)
-            dbApplication = CType(xsr.Deserialize(sr), DataSet)
-
-            sr.Close()
+            Try
+                dbApplication = CType(xsr.Deserialize(sr), DataSet)
+            Finally
+                sr.Close()
+            End Try
 
             ' Files written before some settings existed lack those rows, so each missing row is
             ' added with a default and later lookups still find it.
@@ -585,7 +587,14 @@ Partial Public Class frmMain
         sr = New StreamReader(sSTCDatabasefile)
         ' The screenplay DataSet must hold tblSceneCard and tblScreenPlay tables for the steps
         ' below.
-        dsSTCDatabase = CType(xsr.Deserialize(sr), DataSet)
+        Try
+            dsSTCDatabase = CType(xsr.Deserialize(sr), DataSet)
+        Catch ex As Exception
+            sr.Close()
+            frmProgress.Close()
+            MessageBox.Show(ex.Message, "File Error", MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
         sr.Close()
 
@@ -600,6 +609,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
 
+        Dim bExportOK As Boolean = True
         Try
             ' Appending an empty string creates an empty file even when no section is ticked.
             My.Computer.FileSystem.WriteAllText(sScreenPlayName, "", True)
@@ -736,6 +746,7 @@ Partial Public Class frmMain
             ' An error stops the writing at that point; the text already appended stays in the
             ' file.
             MessageBox.Show(ex.Message, "File Error", MessageBoxButtons.OK)
+            bExportOK = False
         End Try
 
         dtScenario = Nothing
@@ -746,8 +757,10 @@ Partial Public Class frmMain
         frmProgress.Close()
         dg_ExportOptions = Nothing
         frmProgress = Nothing
-        MessageBox.Show("Screenplay Exported Successfully!", "Export Screenplay to Text", _
-            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If bExportOK Then
+            MessageBox.Show("Screenplay Exported Successfully!", "Export Screenplay to Text", _
+                MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
     End Sub
 
 End Class
