@@ -82,8 +82,12 @@ Partial Public Class frmMain
 		Dim sFile As String = GetDatabasePath() & "RensaVanScreenPlay" & lsvScreenplays.SelectedItems(0).Tag & ".stc"
 		Dim sFileReader As New StreamReader(sFile)
 
-		Dim ds As DataSet = CType(SerialReader.Deserialize(sFileReader), DataSet)
-		sFileReader.Close()
+		Dim ds As DataSet
+		Try
+			ds = CType(SerialReader.Deserialize(sFileReader), DataSet)
+		Finally
+			sFileReader.Close()
+		End Try
 
 		Dim dtblScreenplay As DataTable = ds.Tables("tblScreenPlay")
 		Dim drScreenPlay As DataRow = dtblScreenplay.Rows(0)
@@ -114,7 +118,10 @@ Partial Public Class frmMain
 			frmStatus1.pb.Value = 100
 			frmStatus1.Refresh()
 		Catch ex As Exception
+			If writer IsNot Nothing Then writer.Close()
             MessageBox.Show(ex.Message, "File Error", MessageBoxButtons.OK)
+			frmStatus1.Close()
+			Exit Sub
 		End Try
 		frmStatus1.Close()
 		frmStatus1 = Nothing
@@ -169,6 +176,7 @@ Partial Public Class frmMain
 			WriteScreenPlay(ds)
 			FillList()
 		Catch ex As Exception
+			If sFileReader IsNot Nothing Then sFileReader.Close()
 			MessageBox.Show("Unable to import the selected screenplay due to " & ControlChars.CrLf & ex.Message, "Import Screenplay Error", MessageBoxButtons.OK)
 		End Try
 
@@ -374,9 +382,11 @@ Partial Public Class frmMain
             End If
         End With
 
+        Dim fout As StreamReader = Nothing
+        Dim frmStatus1 As frmStatus = Nothing
         Try
             Dim bAllNew As Boolean = False
-            Dim fout As StreamReader = New StreamReader(fileName)
+            fout = New StreamReader(fileName)
             FileContents = fout.ReadToEnd
             ' The whole file is read first; a PLATFORM value other than "MAC" stops the import
             ' before anything is created.
@@ -386,7 +396,7 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Dim frmStatus1 As New frmStatus
+            frmStatus1 = New frmStatus
             frmStatus1.lblMessage.Text = "Importing "
             frmStatus1.pb.Value = 0
             frmStatus1.pb.Maximum = 100
@@ -696,8 +706,9 @@ Partial Public Class frmMain
             frmStatus1.Close()
             frmStatus1 = Nothing
         Catch x As Exception
-            ' The Catch only reports the failure; the progress form and the file reader stay open
-            ' on this path.
+            ' The Catch closes the file reader and the progress form, then reports the failure.
+            If fout IsNot Nothing Then fout.Close()
+            If frmStatus1 IsNot Nothing Then frmStatus1.Close()
             MessageBox.Show("Unable to import the selected screenplay due to " & ControlChars.CrLf & x.Message, "Import Screenplay Error", MessageBoxButtons.OK)
         End Try
 
