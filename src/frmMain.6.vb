@@ -69,8 +69,11 @@ Partial Public Class frmMain
         sr = New StreamReader(sXmlFilePath)
 
         Dim dsCustomers As DataSet
-        dsCustomers = CType(xml.Deserialize(sr), DataSet)
-        sr.Close()
+        Try
+            dsCustomers = CType(xml.Deserialize(sr), DataSet)
+        Finally
+            sr.Close()
+        End Try
 
         Dim dtCustomers As DataTable
         dtCustomers = dsCustomers.Tables("tblScreenPlay")
@@ -252,6 +255,10 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' A network error, a missing tag and a short version string all end up here.
             MessageBox.Show("Unable to check for updates at this time.", "Check for Updates", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            If oStream IsNot Nothing Then oStream.Close()
+            If oClient IsNot Nothing Then oClient.Dispose()
         End Try
 
 
@@ -304,8 +311,11 @@ Partial Public Class frmMain
                     ' This path is built the same way as in the export, from the database path,
                     ' the prefix, the Tag as a string and ".stc".
                     sr = New StreamReader(RensaVanMain.GetDatabasePath & "RensaVanScreenPlay" & CStr(Me.lsvScreenplays.SelectedItems(0).Tag) & ".stc")
-                    dsScreenPlay = CType(xml.Deserialize(sr), DataSet)
-                    sr.Close()
+                    Try
+                        dsScreenPlay = CType(xml.Deserialize(sr), DataSet)
+                    Finally
+                        sr.Close()
+                    End Try
                     dtScreenPlay = dsScreenPlay.Tables("tblScreenPlay")
                     dtScreenPlay.Rows(0).BeginEdit()
                     Dim sTitle As String = InputBox("Enter a new name for this version.", "Save As", CStr(dtScreenPlay.Rows(0)("Title")))
@@ -390,15 +400,15 @@ Partial Public Class frmMain
                 End If
                 If bSize = True Then
                     If aBCount = 5 Then
-                        ' Hex gives no leading zero, so the bytes 00 00 00 1C build "0001C", which
-                        ' parses to 28.
+                        ' Each byte adds two hex digits, so the bytes 00 00 00 1C build "0000001C",
+                        ' which parses to 28.
                         nSize = Int32.Parse(strSize, NumberStyles.HexNumber)
                         aBCount = 1
                         bSize = False
                         bType = True
                         sType = String.Empty
                     Else
-                        strSize = strSize & Hex(aB(0))
+                        strSize = strSize & aB(0).ToString("X2")
                     End If
                 End If
                 'Here is the type size 00 00 xx 00
