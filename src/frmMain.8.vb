@@ -72,8 +72,15 @@ Partial Public Class frmMain
         Dim R As New StreamReader(strStcFile)
         ' The file holds an XML-serialized DataSet. Only the scene card table drives the export,
         ' one row per scene, in stored row order.
-        Dim stcScreenPlay As DataSet = CType(X.Deserialize(R), DataSet)
-        R.Close()
+        Dim stcScreenPlay As DataSet
+        Try
+            stcScreenPlay = CType(X.Deserialize(R), DataSet)
+        Catch
+            statusWindow.Close()
+            Throw
+        Finally
+            R.Close()
+        End Try
         Dim stcScenes As DataTable = stcScreenPlay.Tables("tblSceneCard") 'There's only one of these
         Dim stcInfo As DataTable = stcScreenPlay.Tables("tblScreenPlay") 'Same here
 
@@ -224,6 +231,11 @@ Partial Public Class frmMain
             FileClose(1)
 
         Catch ex As Exception
+            statusWindow.Close()
+            MessageBox.Show(ex.Message, "Export Screenplay to Final Draft", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        Finally
+            FileClose(1)
         End Try
 
         'Release the datatables
@@ -296,8 +308,15 @@ Partial Public Class frmMain
         Dim X As New System.Xml.Serialization.XmlSerializer(GetType(System.Data.DataSet))
         Dim strStcFile As String = RensaVanMain.GetDatabasePath & "RensaVanScreenPlay" & lsvScreenplays.SelectedItems(0).Tag & ".stc"
         Dim R As New StreamReader(strStcFile)
-        Dim stcScreenPlay As DataSet = CType(X.Deserialize(R), DataSet)
-        R.Close()
+        Dim stcScreenPlay As DataSet
+        Try
+            stcScreenPlay = CType(X.Deserialize(R), DataSet)
+        Catch
+            statusWindow.Close()
+            Throw
+        Finally
+            R.Close()
+        End Try
         Dim stcScenes As DataTable = stcScreenPlay.Tables("tblSceneCard") 'There's only one of these
         Dim stcInfo As DataTable = stcScreenPlay.Tables("tblScreenPlay") 'Same here
 
@@ -687,14 +706,20 @@ Partial Public Class frmMain
             writer.Formatting = Xml.Formatting.Indented
 
             'Write the document and close it
-            stcDocument.Save(writer)
-            ' Passing Nothing as the encoding makes XmlTextWriter write UTF-8, and Indented
-            ' formatting puts each element on its own line. Save must finish before Close releases
-            ' the file.
-            writer.Close()
+            Try
+                stcDocument.Save(writer)
+            Finally
+                ' Passing Nothing as the encoding makes XmlTextWriter write UTF-8, and Indented
+                ' formatting puts each element on its own line. Save must finish before Close releases
+                ' the file.
+                writer.Close()
+            End Try
             stcDocument = Nothing
 
         Catch ex As Exception
+            statusWindow.Close()
+            MessageBox.Show(ex.Message, "Export Screenplay to Final Draft Version 8", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         'Release the datatables
