@@ -312,7 +312,7 @@ Partial Public Class frmMain
                             ' When the first child is a bare text node, the whole InnerText is
                             ' used. Otherwise only Text elements are read, and AllCaps styling is
                             ' applied by upper-casing.
-                            If elemChildNode.ChildNodes.Item(0).Name = "#text" Then
+                            If elemChildNode.ChildNodes.Count = 0 OrElse elemChildNode.ChildNodes.Item(0).Name = "#text" Then
                                 strScript &= elemChildNode.InnerText
                             Else
                                 For Each element As XmlElement In elemChildNode.ChildNodes
@@ -339,7 +339,7 @@ Partial Public Class frmMain
                             ' tab plus five spaces before a parenthetical, and one tab before
                             ' dialogue.
                             strScript &= vbTab & vbTab
-                            If elemChildNode.ChildNodes.Item(0).Name = "#text" Then
+                            If elemChildNode.ChildNodes.Count = 0 OrElse elemChildNode.ChildNodes.Item(0).Name = "#text" Then
                                 strScript &= elemChildNode.InnerText.ToUpper
                             Else
                                 For Each element As XmlElement In elemChildNode.ChildNodes
@@ -358,7 +358,7 @@ Partial Public Class frmMain
 
                         Case "Parenthetical"
                             strScript &= vbTab & "     "
-                            If elemChildNode.ChildNodes.Item(0).Name = "#text" Then
+                            If elemChildNode.ChildNodes.Count = 0 OrElse elemChildNode.ChildNodes.Item(0).Name = "#text" Then
                                 strScript &= elemChildNode.InnerText
                             Else
                                 For Each element As XmlElement In elemChildNode.ChildNodes
@@ -380,7 +380,7 @@ Partial Public Class frmMain
 
                         Case "Dialogue"
                             strScript &= vbTab
-                            If elemChildNode.ChildNodes.Item(0).Name = "#text" Then
+                            If elemChildNode.ChildNodes.Count = 0 OrElse elemChildNode.ChildNodes.Item(0).Name = "#text" Then
                                 strScript &= elemChildNode.InnerText
                             Else
                                 For Each element As XmlElement In elemChildNode.ChildNodes
@@ -415,8 +415,8 @@ Partial Public Class frmMain
                                             Select Case strDialogPartType
                                                 Case "Character"
                                                     strScript &= vbTab & vbTab
-                                                    If paragraph.ChildNodes.Item(0).Name = "#text" Then
-                                                        strScript &= elemChildNode.InnerText.ToUpper
+                                                    If paragraph.ChildNodes.Count = 0 OrElse paragraph.ChildNodes.Item(0).Name = "#text" Then
+                                                        strScript &= paragraph.InnerText.ToUpper
                                                     Else
                                                         For Each element As XmlElement In paragraph.ChildNodes
 
@@ -436,8 +436,8 @@ Partial Public Class frmMain
                                                     strScript &= vbTab & "     "
 
 
-                                                    If paragraph.ChildNodes.Item(0).Name = "#text" Then
-                                                        strScript &= elemChildNode.InnerText
+                                                    If paragraph.ChildNodes.Count = 0 OrElse paragraph.ChildNodes.Item(0).Name = "#text" Then
+                                                        strScript &= paragraph.InnerText
                                                     Else
                                                         For Each element As XmlElement In paragraph.ChildNodes
 
@@ -459,8 +459,8 @@ Partial Public Class frmMain
                                                 Case "Dialogue"
                                                     strScript &= vbTab
 
-                                                    If paragraph.ChildNodes.Item(0).Name = "#text" Then
-                                                        strScript &= elemChildNode.InnerText
+                                                    If paragraph.ChildNodes.Count = 0 OrElse paragraph.ChildNodes.Item(0).Name = "#text" Then
+                                                        strScript &= paragraph.InnerText
                                                     Else
                                                         For Each element As XmlElement In paragraph.ChildNodes
 
@@ -503,22 +503,26 @@ Partial Public Class frmMain
 
             ' The loop only closes a card when the next one starts, so the last open card is
             ' finished and added here.
-            rowScene("Script") = strScript
-            rowScene("PositionWidth") = 184
-            rowScene("Description") = String.Empty
-            rowScene("Notes") = String.Empty
-            rowScene("EmotionalChange") = String.Empty
-            rowScene("Conflict") = String.Empty
+            If boolWaitingForScene = False Then
+                rowScene("Script") = strScript
+                rowScene("PositionWidth") = 184
+                rowScene("Description") = String.Empty
+                rowScene("Notes") = String.Empty
+                rowScene("EmotionalChange") = String.Empty
+                rowScene("Conflict") = String.Empty
+            End If
 
             ' The page count is the page of the last non-omitted scene heading, not a count of
             ' pages in the file.
             rowMovie("PageCount") = strLastPageNumber
             rowMovie("FormWidth") = 1000
 
-            rowScene("SceneCardID") = RensaVanMain.GetNewSceneCardID(dsNew.Tables("tblSceneCard"))
+            If boolWaitingForScene = False Then
+                rowScene("SceneCardID") = RensaVanMain.GetNewSceneCardID(dsNew.Tables("tblSceneCard"))
 
 
-            tblSceneCard.Rows.Add(rowScene)
+                tblSceneCard.Rows.Add(rowScene)
+            End If
 
             ' The page range is split into four acts. For a last page of 110: act 2 ends at 110/2
             ' = 55, act 3 starts at 56, act 1 ends at 55*0.45 = 24.75, rounded to 25, and act 2
@@ -625,6 +629,7 @@ Partial Public Class frmMain
                 Row.EndEdit()
 
             Next
+            brdTemp.Dispose()
 
             ' The new title is registered first so the project row carries its ScreenPlayID before
             ' the dataset is written.
