@@ -479,14 +479,14 @@ Public Class frmSetupPayoff
         currentPayoffItem.Text = dlgAddSetupPayoff.txtDescription.Text
 
         ' With one set-up picked, columns 1, 2 and 4 take its text, ID and scene card ID;
-        ' otherwise the item is drawn red with zero IDs.
+        ' otherwise an unlinked item is drawn red with zero IDs and a linked one keeps its link.
         With dlgAddSetupPayoff.lsvSetupsPayoffs.SelectedItems
             If .Count = 1 Then
                 currentPayoffItem.SubItems(1).Text = .Item(0).Text & " in " & .Item(0).SubItems(1).Text
                 currentPayoffItem.SubItems(2).Text = .Item(0).SubItems(2).Text
                 currentPayoffItem.SubItems(3).Text = drPayoff.Item("ScenePayoffID")
                 currentPayoffItem.SubItems(4).Text = .Item(0).SubItems(3).Text
-            Else
+            ElseIf CInt(currentPayoffItem.SubItems(2).Text) = 0 Then
                 currentPayoffItem.SubItems(1).Text = String.Empty
                 currentPayoffItem.SubItems(2).Text = "0"
                 currentPayoffItem.SubItems(3).Text = drPayoff("ScenePayoffID")
@@ -540,6 +540,7 @@ Public Class frmSetupPayoff
                 mnuPayoffDelete.Visible = True
                 If CInt(.SelectedItems.Item(0).SubItems(4).Text) = 0 Then
                     mnuPayoffGotoSetup.Visible = False
+                    mnuUnlink.Visible = False
                 Else
                     mnuUnlink.Visible = True
                     mnuPayoffGotoSetup.Visible = True
@@ -662,9 +663,9 @@ Public Class frmSetupPayoff
 
             WriteScreenPlay(mdsScreenPlay)
             Dim currentSetupItem As ListViewItem = lsvSetups.SelectedItems(0)
+            currentSetupItem.Text = dlgAddSetupPayoff.txtDescription.Text
             With dlgAddSetupPayoff.lsvSetupsPayoffs.SelectedItems
                 If .Count = 1 Then
-                    currentSetupItem.Text = dlgAddSetupPayoff.txtDescription.Text
                     currentSetupItem.SubItems(1).Text = .Item(0).Text & " in " & .Item(0).SubItems(1).Text
                     currentSetupItem.SubItems(2).Text = .Item(0).SubItems(2).Text
                     currentSetupItem.SubItems(4).Text = .Item(0).SubItems(3).Text
