@@ -1464,10 +1464,9 @@ again2:
                 Me.Text = frmTitleAndLogLine.txtTitle.Text
                 lblLogLine.Text = frmTitleAndLogLine.txtLogLine.Text
                 dr.Item("LogLine") = frmTitleAndLogLine.txtLogLine.Text
-                dr.Item("PageCount") = frmTitleAndLogLine.txtPageCount.Text
+                dr.Item("PageCount") = CInt(Val(frmTitleAndLogLine.txtPageCount.Text))
                 dr.Item("GeneralNotes") = String.Empty
-                ' PageCount is a string from the text box here. It is converted to the Integer
-                ' parameter, so a non-numeric page count throws into the Catch below.
+                ' PageCount is read from the text box with Val, as its range check reads it.
                 SetSectionPageRanges(dr.Item("PageCount"))
                 SetBeatSheetLabels()
                 ' New boards start at the full width of the screen's working area, and that width
@@ -2046,9 +2045,9 @@ again2:
             ' Val compares the text numerically: "110" equals a stored 110, so the cards are not
             ' re-paged.
             If dr.Item("PageCount") <> Val(frmTitleAndLogLine.txtPageCount.Text) Then
-                ChangePageCount(frmTitleAndLogLine.txtPageCount.Text)
+                ChangePageCount(CInt(Val(frmTitleAndLogLine.txtPageCount.Text)))
             End If
-            dr.Item("PageCount") = frmTitleAndLogLine.txtPageCount.Text
+            dr.Item("PageCount") = CInt(Val(frmTitleAndLogLine.txtPageCount.Text))
         End If
 
         If frmGeneralNotes.mbIChanged Then

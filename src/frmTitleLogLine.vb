@@ -69,10 +69,10 @@ Public Class frmTitleLogLine
         ' row still holds the old count during that call. Example: stored 110 and text "120" calls
         ' ChangePageCount(120).
         If (drScreenPlay("PageCount") <> Val(txtPageCount.Text)) Then
-            MyMovieBoard.ChangePageCount(CInt(txtPageCount.Text))
+            MyMovieBoard.ChangePageCount(CInt(Val(txtPageCount.Text)))
         End If
 
-        drScreenPlay("PageCount") = txtPageCount.Text
+        drScreenPlay("PageCount") = CInt(Val(txtPageCount.Text))
         drScreenPlay.EndEdit()
 
         MyMovieBoard.lblLogLine.Text = txtLogLine.Text
