@@ -65,7 +65,7 @@ Public Class BoardDialogTests
                  Dim ds As DataSet = Field(oBoard, "mdsScreenPlay")
                  Dim dtSetups = ds.Tables("tblSceneSetup")
                  Dim dtPayoffs = ds.Tables("tblScenePayoff")
-                 Dim oPayoffID, oUnlinked, oRelinked, sEdited As Object
+                 Dim oPayoffID, oUnlinked, oRelinked, sEdited, sEditedItem As Object
                  Using dWindow As New DialogDriver, dAsk As New DialogDriver
                      ' A set-up with nothing to pay it off yet, from the window's menu bar.
                      dWindow.On(Of frmSetupPayoff)(Sub(f)
@@ -106,6 +106,7 @@ Public Class BoardDialogTests
                                                        oRelinked = dtSetups.Rows(0)("ScenePayOffID")
                                                        ClickMenu(f.mnuSetup, f.mnuSetupEdit)
                                                        sEdited = dtSetups.Rows(0)("Setup")
+                                                       sEditedItem = f.lsvSetups.Items(0).Text
                                                        ClickMenu(f.mnuSetup, f.mnuSetupDelete)
                                                        f.cmdDone.PerformClick()
                                                    End Sub)
@@ -125,6 +126,7 @@ Public Class BoardDialogTests
                  Assert.Equal(DBNull.Value, oUnlinked)
                  Assert.Equal(oPayoffID, oRelinked)
                  Assert.Equal("The loaded gun in the drawer", sEdited)
+                 Assert.Equal(sEdited, sEditedItem)
                  Assert.Equal(0, dtSetups.Rows.Count)
                  Assert.Equal(0, dtPayoffs.Rows.Count)
                  Assert.Equal(Color.Yellow, oSetupCard.lblSetupPayOff.BackColor)

@@ -85,6 +85,18 @@ Public Class BoardJobTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub HoverTextWrapsLongNotesWithoutLosingText()
+        OnUi(Sub()
+                 NewDataFolder()
+                 Dim oCard = Card(NewScreenplay("Heist"), "Catalyst")
+                 oCard.txtSceneHeading.Text = "INT. BANK"
+                 oCard.txtNotes.Text = New String("x"c, 60) & " the end, at last"
+                 Run(oCard, "SetToolTip", oCard, EventArgs.Empty)
+                 Assert.Equal("INT. BANK" & vbCrLf & oCard.txtSceneDescription.Text & vbCrLf & New String("x"c, 50) & vbCrLf & New String("x"c, 10) & " the end, at last", oCard.ToolTip1.GetToolTip(oCard))
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Clicks into a box and types as the keyboard does: each key comes to the box as a character
     ''' message.
@@ -261,6 +273,17 @@ Public Class BoardJobTests
                  f.txtPageCount.Text = "4"
                  Run(f, "txtPageCount_LostFocus", f.txtPageCount, EventArgs.Empty)
                  Assert.Equal("4", f.txtPageCount.Text)
+                 ' The check reads the leading number, and so do the title window's and the board's saves.
+                 f.txtPageCount.Text = "120 pages"
+                 Using d As New DialogDriver
+                     d.Answer("OK")
+                     f.cmdSave.PerformClick()
+                 End Using
+                 Assert.Equal(120, CInt(Saved(oBoard).Tables("tblScreenPlay").Rows(0)("PageCount")))
+                 f.txtPageCount.Text = "130 pages"
+                 f.txtLogLine.Text = "A thief robs a bank."
+                 Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
+                 Assert.Equal(130, CInt(Saved(oBoard).Tables("tblScreenPlay").Rows(0)("PageCount")))
              End Sub)
     End Sub
 
@@ -525,6 +548,15 @@ Public Class BoardJobTests
                  RensaVanMain.gbAutoTips = False
                  Assert.Equal(oLost.Left + 15, oCard.Left)
                  Assert.Equal("Buddy Love: All Is Lost", sTopic.Trim)
+                 ' A card pushed on by the shift keeps its new place when the board is saved.
+                 Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
+                 Dim oPushed = Card(oBoard, "Bad Guys")
+                 Run(oPushed, "SceneCard_MouseDown", oPushed, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                 Run(oPushed, "SceneCard_MouseMove", oPushed, New MouseEventArgs(MouseButtons.Left, 0, 10 + oLost.Left - oPushed.Left, 10 + oLost.Top - oPushed.Top, 0))
+                 Run(oPushed, "SceneCard_MouseUp", oPushed, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                 Assert.Equal(oLost.Left + 30, oCard.Left)
+                 Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
+                 Assert.Equal(oCard.Left, CInt(Saved(oBoard).Tables("tblSceneCard").Select("SceneCardID = " & oCard.SceneCardID).Single()("PositionLeft")))
              End Sub)
     End Sub
 

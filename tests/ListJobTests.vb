@@ -213,6 +213,14 @@ Public Class ListJobTests
                      Assert.Equal(before.Rows(i)("PageNumber"), after.Rows(i)("PageNumber"))
                      Assert.Equal(before.Rows(i)("Script").ToString, after.Rows(i)("Script").ToString)
                  Next
+                 ' Empty paragraphs, dual dialogue and an omitted last scene.
+                 File.WriteAllText(sFolder & "Draft.fdx", "<FinalDraft DocumentType=""Script""><Content>" &
+                     "<Paragraph Type=""Scene Heading""><SceneProperties Page=""1""/><Text>INT. BANK</Text></Paragraph><Paragraph Type=""Action""/>" &
+                     "<Paragraph Type=""General""><DualDialogue><Paragraph Type=""Character"">bob</Paragraph><Paragraph Type=""Parenthetical""/><Paragraph Type=""Dialogue"">Hi.</Paragraph></DualDialogue></Paragraph>" &
+                     "<Paragraph Type=""Scene Heading""><SceneProperties Page=""5""/><OmittedScene/></Paragraph></Content></FinalDraft>")
+                 Assert.Equal("The script was imported successfully.", RunWithFile("menuImportFromFinalDraft8_Click", sFolder & "Draft.fdx").Single)
+                 Dim card = CardsOf("Draft").Rows.Cast(Of DataRow).Single
+                 Assert.Equal(vbCrLf & vbCrLf & vbTab & vbTab & "BOB" & vbCrLf & vbTab & "     " & vbCrLf & vbTab & "Hi." & vbCrLf & vbCrLf, card("Script"))
              End Sub)
     End Sub
 
