@@ -482,11 +482,11 @@ Partial Public Class frmMain
             ' shown and is released after the cards are read.
             Dim fmb As New frmMovieBoard
 
-            Dim iStartPageIXIL As Integer
-            Dim iEndPageIXIL As Integer
-            Dim offsetIXIL As Integer
-            Dim pageNumIXIL As Integer
-            Dim rangeIXIL As Integer
+            Dim iAct1StartPage As Integer
+            Dim iAct2StartPage As Integer
+            Dim iAct3StartPage As Integer
+            Dim iAct1EndPage As Integer
+            Dim iAct2EndPage As Integer
             Dim iAct3EndPage As Integer
             Dim iAct4StartPage As Integer
             Dim iAct4EndPage As Integer
@@ -494,12 +494,12 @@ Partial Public Class frmMain
             ' With 110 pages: range 55, offset 56, pageNum CInt(24.75)=25, end 26, act 3 end
             ' 56+(55-26)=85, so the acts span 1-25, 26-55, 56-85 and 86-110; CInt rounds halves to
             ' even, so 111 pages gives a range of 56.
-            iStartPageIXIL = 1
-            rangeIXIL = CInt(drow.Item("PageCount") / 2)
-            offsetIXIL = rangeIXIL + 1
-            pageNumIXIL = CInt(rangeIXIL * 0.45)
-            iEndPageIXIL = pageNumIXIL + 1
-            iAct3EndPage = offsetIXIL + (rangeIXIL - iEndPageIXIL)
+            iAct1StartPage = 1
+            iAct2EndPage = CInt(drow.Item("PageCount") / 2)
+            iAct3StartPage = iAct2EndPage + 1
+            iAct1EndPage = CInt(iAct2EndPage * 0.45)
+            iAct2StartPage = iAct1EndPage + 1
+            iAct3EndPage = iAct3StartPage + (iAct2EndPage - iAct2StartPage)
             iAct4StartPage = iAct3EndPage + 1
             iAct4EndPage = CInt(drow.Item("PageCount"))
             dtblTemp.Rows.Add(drow)
@@ -596,11 +596,11 @@ Partial Public Class frmMain
 
                 ' The vertical position is the matching act border's Top plus 4; a page outside
                 ' every range keeps the previous card's value, or 0 for the first card.
-                If drowS.Item("PageNumber") >= iStartPageIXIL And drowS.Item("PageNumber") <= pageNumIXIL Then
+                If drowS.Item("PageNumber") >= iAct1StartPage And drowS.Item("PageNumber") <= iAct1EndPage Then
                     bitmapPoint = fmb.lblActBorder0.Top + 4
-                ElseIf drowS.Item("PageNumber") >= iEndPageIXIL And drowS.Item("PageNumber") <= rangeIXIL Then
+                ElseIf drowS.Item("PageNumber") >= iAct2StartPage And drowS.Item("PageNumber") <= iAct2EndPage Then
                     bitmapPoint = fmb.lblActBorder1.Top + 4
-                ElseIf drowS.Item("PageNumber") >= offsetIXIL And drowS.Item("PageNumber") <= iAct3EndPage Then
+                ElseIf drowS.Item("PageNumber") >= iAct3StartPage And drowS.Item("PageNumber") <= iAct3EndPage Then
                     bitmapPoint = fmb.lblActBorder2.Top + 4
                 ElseIf drowS.Item("PageNumber") >= iAct4StartPage And drowS.Item("PageNumber") <= iAct4EndPage Then
                     bitmapPoint = fmb.lblActBorder3.Top + 4
@@ -614,17 +614,17 @@ Partial Public Class frmMain
                 ' act's last page lands at the right edge.
                 If bAllNew Then
 
-                    If drowS.Item("PageNumber") >= iStartPageIXIL And drowS.Item("PageNumber") <= pageNumIXIL Then
+                    If drowS.Item("PageNumber") >= iAct1StartPage And drowS.Item("PageNumber") <= iAct1EndPage Then
                         bpstart = CInt(drowS.Item("PageNumber") - 1)
-                        poC = pageNumIXIL - iStartPageIXIL
+                        poC = iAct1EndPage - iAct1StartPage
                         bitmapPoint = fmb.lblActBorder0.Top + 4
-                    ElseIf drowS.Item("PageNumber") >= iEndPageIXIL And drowS.Item("PageNumber") <= rangeIXIL Then
-                        bpstart = CInt(drowS.Item("PageNumber") - iEndPageIXIL)
+                    ElseIf drowS.Item("PageNumber") >= iAct2StartPage And drowS.Item("PageNumber") <= iAct2EndPage Then
+                        bpstart = CInt(drowS.Item("PageNumber") - iAct2StartPage)
                         bitmapPoint = fmb.lblActBorder1.Top + 4
-                        poC = rangeIXIL - iEndPageIXIL
-                    ElseIf drowS.Item("PageNumber") >= offsetIXIL And drowS.Item("PageNumber") <= iAct3EndPage Then
-                        bpstart = CInt(drowS.Item("PageNumber") - offsetIXIL)
-                        poC = iAct3EndPage - offsetIXIL
+                        poC = iAct2EndPage - iAct2StartPage
+                    ElseIf drowS.Item("PageNumber") >= iAct3StartPage And drowS.Item("PageNumber") <= iAct3EndPage Then
+                        bpstart = CInt(drowS.Item("PageNumber") - iAct3StartPage)
+                        poC = iAct3EndPage - iAct3StartPage
                         bitmapPoint = fmb.lblActBorder2.Top + 4
                     ElseIf drowS.Item("PageNumber") >= iAct4StartPage And drowS.Item("PageNumber") <= iAct4EndPage Then
                         bpstart = CInt(drowS.Item("PageNumber") - iAct4StartPage)
