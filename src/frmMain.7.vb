@@ -27,11 +27,11 @@ Partial Public Class frmMain
       Dim strHeading As String = String.Empty
       Dim strDialogue As String = String.Empty
       Dim nAct1Start As Integer = 0
-      Dim nAct1End As Integer = 0
-      Dim nAct2b_Start As Integer = 0
-      Dim nAct2b_End As Integer = 0
-      Dim nAct2a_Start As Integer = 0
       Dim nAct2a_End As Integer = 0
+      Dim nAct2a_Start As Integer = 0
+      Dim nAct2b_End As Integer = 0
+      Dim nAct2b_Start As Integer = 0
+      Dim nAct1End As Integer = 0
       Dim nAct3Start As Integer = 0
       Dim nByte As Integer = 0
       Dim nAct3End As Integer = 0
@@ -326,11 +326,11 @@ Partial Public Class frmMain
       dtSceneCard.Rows.Add(drSceneCardAvid)
 
       nAct1Start = 1
-      nAct1End = CInt(CDbl(strPageCount) / 2)
-      nAct2a_Start = nAct1End + 1
-      nAct2a_End = CInt(nAct1End * 0.45)
+      nAct2a_End = CInt(CDbl(strPageCount) / 2)
       nAct2b_Start = nAct2a_End + 1
-      nAct2b_End = nAct2a_Start + (nAct1End - nAct2b_Start)
+      nAct1End = CInt(nAct2a_End * 0.45)
+      nAct2a_Start = nAct1End + 1
+      nAct2b_End = nAct2b_Start + (nAct2a_End - nAct2a_Start)
       nAct3Start = nAct2b_End + 1
       nAct3End = CInt(strPageCount)
 
@@ -339,17 +339,17 @@ Partial Public Class frmMain
       Dim frmTemp As New frmMovieBoard
       For Each drSceneCard In dtSceneCard.Rows
          nByte += 1
-         If (drSceneCard("PageNumber") >= nAct1Start And drSceneCard("PageNumber") <= nAct2a_End) Then
+         If (drSceneCard("PageNumber") >= nAct1Start And drSceneCard("PageNumber") <= nAct1End) Then
             nThisOffset = CInt(drSceneCard("PageNumber") - 1)
-            x = (nAct2a_End - nAct1Start) + 1
+            x = (nAct1End - nAct1Start) + 1
             nYpos = frmTemp.lblActBorder0.Top + 4
-         ElseIf (drSceneCard("PageNumber") >= nAct2b_Start And drSceneCard("PageNumber") <= nAct1End) Then
-            nThisOffset = CInt(drSceneCard("PageNumber") - nAct2b_Start)
-            nYpos = frmTemp.lblActBorder1.Top + 4
-            x = (nAct1End - nAct2b_Start) + 1
-         ElseIf (drSceneCard("PageNumber") >= nAct2a_Start And drSceneCard("PageNumber") <= nAct2b_End) Then
+         ElseIf (drSceneCard("PageNumber") >= nAct2a_Start And drSceneCard("PageNumber") <= nAct2a_End) Then
             nThisOffset = CInt(drSceneCard("PageNumber") - nAct2a_Start)
-            x = (nAct2b_End - nAct2a_Start) + 1
+            nYpos = frmTemp.lblActBorder1.Top + 4
+            x = (nAct2a_End - nAct2a_Start) + 1
+         ElseIf (drSceneCard("PageNumber") >= nAct2b_Start And drSceneCard("PageNumber") <= nAct2b_End) Then
+            nThisOffset = CInt(drSceneCard("PageNumber") - nAct2b_Start)
+            x = (nAct2b_End - nAct2b_Start) + 1
             nYpos = frmTemp.lblActBorder2.Top + 4
          ElseIf (drSceneCard("PageNumber") >= nAct3Start And drSceneCard("PageNumber") <= nAct3End) Then
             nThisOffset = CInt(drSceneCard("PageNumber") - nAct3Start)
