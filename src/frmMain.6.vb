@@ -68,60 +68,60 @@ Partial Public Class frmMain
         ' handler before any output is written.
         sr = New StreamReader(sXmlFilePath)
 
-        Dim dsCustomers As DataSet
+        Dim dsScreenPlay As DataSet
         Try
-            dsCustomers = CType(xml.Deserialize(sr), DataSet)
+            dsScreenPlay = CType(xml.Deserialize(sr), DataSet)
         Finally
             sr.Close()
         End Try
 
-        Dim dtCustomers As DataTable
-        dtCustomers = dsCustomers.Tables("tblScreenPlay")
+        Dim dtScreenPlay As DataTable
+        dtScreenPlay = dsScreenPlay.Tables("tblScreenPlay")
 
-        Dim rContacts As DataRow
+        Dim drScreenPlay As DataRow
 
         ' Only the first row of tblScreenPlay is exported. A table with no rows throws here.
-        rContacts = dtCustomers.Rows(0)
+        drScreenPlay = dtScreenPlay.Rows(0)
 
         Dim xmlString As String = String.Empty
 
         ' A page count other than 110 only raises a warning, and the export continues. For
         ' example, a 120-page script shows the message and the file is still written.
-        If rContacts("PageCount") <> 110 Then MessageBox.Show("This screenplay has " & rContacts("PageCount") & " pages and is only compatible with RensaVan Version 2.0 or higher.", "Export for Mac", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If drScreenPlay("PageCount") <> 110 Then MessageBox.Show("This screenplay has " & drScreenPlay("PageCount") & " pages and is only compatible with RensaVan Version 2.0 or higher.", "Export for Mac", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         xmlString = "<SCREENPLAY>" & "<PLATFORM>WINDOWS</PLATFORM>" & "<VERSION>" & String.Format("Version {0}", My.Application.Info.Version.ToString())
         ' Concatenating with "" turns a DBNull field into an empty string before StripChar
         ' receives it with 13. Every free-text field below follows the same pattern.
-        xmlString = xmlString & "</VERSION>" & "<TITLE>" & StripChar(13, rContacts("Title") & "") & "</TITLE>"
-        xmlString = xmlString & "<LOGLINE>" & StripChar(13, rContacts("LogLine") & "") & "</LOGLINE>"
+        xmlString = xmlString & "</VERSION>" & "<TITLE>" & StripChar(13, drScreenPlay("Title") & "") & "</TITLE>"
+        xmlString = xmlString & "<LOGLINE>" & StripChar(13, drScreenPlay("LogLine") & "") & "</LOGLINE>"
         ' Genre and FormWidth are appended as they are, without StripChar.
-        xmlString = xmlString & "<GENRE>" & rContacts("Genre") & "</GENRE>"
-        xmlString = xmlString & "<FORMWIDTH>" & rContacts("FormWidth") & "</FORMWIDTH>"
-        xmlString = xmlString & "<BEAT1>" & StripChar(13, rContacts("Beat1") & "") & "</BEAT1>"
-        xmlString = xmlString & "<BEAT2>" & StripChar(13, rContacts("Beat2") & "") & "</BEAT2>"
-        xmlString = xmlString & "<BEAT3>" & StripChar(13, rContacts("Beat3") & "") & "</BEAT3>"
-        xmlString = xmlString & "<BEAT4>" & StripChar(13, rContacts("Beat4") & "") & "</BEAT4>"
-        xmlString = xmlString & "<BEAT5>" & StripChar(13, rContacts("Beat5") & "") & "</BEAT5>"
-        xmlString = xmlString & "<BEAT6>" & StripChar(13, rContacts("Beat6") & "") & "</BEAT6>"
-        xmlString = xmlString & "<BEAT7>" & StripChar(13, rContacts("Beat7") & "") & "</BEAT7>"
-        xmlString = xmlString & "<BEAT8>" & StripChar(13, rContacts("Beat8") & "") & "</BEAT8>"
-        xmlString = xmlString & "<BEAT9>" & StripChar(13, rContacts("Beat9") & "") & "</BEAT9>"
-        xmlString = xmlString & "<BEAT10>" & StripChar(13, rContacts("Beat10") & "") & "</BEAT10>"
-        xmlString = xmlString & "<BEAT11>" & StripChar(13, rContacts("Beat11") & "") & "</BEAT11>"
-        xmlString = xmlString & "<BEAT12>" & StripChar(13, rContacts("Beat12") & "") & "</BEAT12>"
-        xmlString = xmlString & "<BEAT13>" & StripChar(13, rContacts("Beat13") & "") & "</BEAT13>"
-        xmlString = xmlString & "<BEAT14>" & StripChar(13, rContacts("Beat14") & "") & "</BEAT14>"
-        xmlString = xmlString & "<BEAT15>" & StripChar(13, rContacts("Beat15") & "") & "</BEAT15>"
-        xmlString = xmlString & "<GENERALNOTES>" & StripChar(13, rContacts("GeneralNotes") & "") & "</GENERALNOTES>"
-        xmlString = xmlString & "<PAGECOUNT>" & rContacts("PageCount") & "</PAGECOUNT>"
+        xmlString = xmlString & "<GENRE>" & drScreenPlay("Genre") & "</GENRE>"
+        xmlString = xmlString & "<FORMWIDTH>" & drScreenPlay("FormWidth") & "</FORMWIDTH>"
+        xmlString = xmlString & "<BEAT1>" & StripChar(13, drScreenPlay("Beat1") & "") & "</BEAT1>"
+        xmlString = xmlString & "<BEAT2>" & StripChar(13, drScreenPlay("Beat2") & "") & "</BEAT2>"
+        xmlString = xmlString & "<BEAT3>" & StripChar(13, drScreenPlay("Beat3") & "") & "</BEAT3>"
+        xmlString = xmlString & "<BEAT4>" & StripChar(13, drScreenPlay("Beat4") & "") & "</BEAT4>"
+        xmlString = xmlString & "<BEAT5>" & StripChar(13, drScreenPlay("Beat5") & "") & "</BEAT5>"
+        xmlString = xmlString & "<BEAT6>" & StripChar(13, drScreenPlay("Beat6") & "") & "</BEAT6>"
+        xmlString = xmlString & "<BEAT7>" & StripChar(13, drScreenPlay("Beat7") & "") & "</BEAT7>"
+        xmlString = xmlString & "<BEAT8>" & StripChar(13, drScreenPlay("Beat8") & "") & "</BEAT8>"
+        xmlString = xmlString & "<BEAT9>" & StripChar(13, drScreenPlay("Beat9") & "") & "</BEAT9>"
+        xmlString = xmlString & "<BEAT10>" & StripChar(13, drScreenPlay("Beat10") & "") & "</BEAT10>"
+        xmlString = xmlString & "<BEAT11>" & StripChar(13, drScreenPlay("Beat11") & "") & "</BEAT11>"
+        xmlString = xmlString & "<BEAT12>" & StripChar(13, drScreenPlay("Beat12") & "") & "</BEAT12>"
+        xmlString = xmlString & "<BEAT13>" & StripChar(13, drScreenPlay("Beat13") & "") & "</BEAT13>"
+        xmlString = xmlString & "<BEAT14>" & StripChar(13, drScreenPlay("Beat14") & "") & "</BEAT14>"
+        xmlString = xmlString & "<BEAT15>" & StripChar(13, drScreenPlay("Beat15") & "") & "</BEAT15>"
+        xmlString = xmlString & "<GENERALNOTES>" & StripChar(13, drScreenPlay("GeneralNotes") & "") & "</GENERALNOTES>"
+        xmlString = xmlString & "<PAGECOUNT>" & drScreenPlay("PageCount") & "</PAGECOUNT>"
 
         ' One string carries the closing tag of each section and the opening tag of the next,
         ' which keeps the section order fixed: SCENECARDS, then SETUPS, then PAYOFFS.
         xmlString = xmlString & "<SCENECARDS>"
         'Here is the info for the SceneCards
-        Dim cdsSceneCards As DataTable = dsCustomers.Tables("tblSceneCard")
+        Dim dtSceneCards As DataTable = dsScreenPlay.Tables("tblSceneCard")
         ' One SCENECARD element is written per row, in table order. An empty table still produces
         ' an empty SCENECARDS pair.
-        For Each rSceneCards As DataRow In cdsSceneCards.Rows
+        For Each rSceneCards As DataRow In dtSceneCards.Rows
             xmlString = xmlString & "<SCENECARD>"
 
             xmlString = xmlString & "<SCENECARDID>" & rSceneCards("SceneCardID") & "</SCENECARDID>"
@@ -158,7 +158,7 @@ Partial Public Class frmMain
 
         'Here is the info for the SceneSetups
         Dim tblSceneSetup As DataTable
-        tblSceneSetup = dsCustomers.Tables("tblSceneSetup")
+        tblSceneSetup = dsScreenPlay.Tables("tblSceneSetup")
 
         ' Each setup carries its own ID, the SceneCardID of its card, and the linked
         ' ScenePayoffID, which is written under the PAYOFFID tag.
@@ -174,7 +174,7 @@ Partial Public Class frmMain
         xmlString = xmlString & "</SETUPS><PAYOFFS>"
 
         Dim tblScenePayoff As DataTable
-        tblScenePayoff = dsCustomers.Tables("tblScenePayoff")
+        tblScenePayoff = dsScreenPlay.Tables("tblScenePayoff")
 
         For Each r2 As DataRow In tblScenePayoff.Rows
             xmlString = xmlString & "<PAYOFF>"
