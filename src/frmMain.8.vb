@@ -328,7 +328,7 @@ Partial Public Class frmMain
         Dim t As String
 
         'Set the status bar
-        statusWindow.pb.Maximum = CType(stcScenes.Rows.Count + 1, Integer)
+        statusWindow.pb.Maximum = stcScenes.Rows.Count + 1
 
         'File Export
         Try

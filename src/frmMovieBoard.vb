@@ -1142,7 +1142,7 @@ again2:
                 ' Colour keys outside 0-10 are reset to 0 in the row. ColorKey itself is not
                 ' checked for DBNull here.
                 If CInt(.Item("ColorKey")) < 0 Or CInt(.Item("ColorKey")) > 10 Then
-                    .Item("ColorKey") = CInt(0)
+                    .Item("ColorKey") = 0
                 End If
                 scSceneCard.Color = CInt(.Item("ColorKey"))
 
@@ -1150,38 +1150,38 @@ again2:
                 ' or before they were filled. They become 0 before the range checks, which would
                 ' fail on DBNull.
                 If .Item("ColorKey2") Is DBNull.Value Then
-                    .Item("ColorKey2") = CInt(0)
+                    .Item("ColorKey2") = 0
                 End If
                 If .Item("ColorKey3") Is DBNull.Value Then
-                    .Item("ColorKey3") = CInt(0)
+                    .Item("ColorKey3") = 0
                 End If
                 If .Item("ColorKey4") Is DBNull.Value Then
-                    .Item("ColorKey4") = CInt(0)
+                    .Item("ColorKey4") = 0
                 End If
                 If .Item("ColorKey5") Is DBNull.Value Then
-                    .Item("ColorKey5") = CInt(0)
+                    .Item("ColorKey5") = 0
                 End If
                 If .Item("ColorKey6") Is DBNull.Value Then
-                    .Item("ColorKey6") = CInt(0)
+                    .Item("ColorKey6") = 0
                 End If
                 If CInt(.Item("ColorKey2")) < 0 Or CInt(.Item("ColorKey2")) > 10 Then
-                    .Item("ColorKey2") = CInt(0)
+                    .Item("ColorKey2") = 0
                 End If
                 scSceneCard.Color2 = CInt(.Item("ColorKey2"))
                 If CInt(.Item("ColorKey3")) < 0 Or CInt(.Item("ColorKey3")) > 10 Then
-                    .Item("ColorKey3") = CInt(0)
+                    .Item("ColorKey3") = 0
                 End If
                 scSceneCard.Color3 = CInt(.Item("ColorKey3"))
                 If CInt(.Item("ColorKey4")) < 0 Or CInt(.Item("ColorKey4")) > 10 Then
-                    .Item("ColorKey4") = CInt(0)
+                    .Item("ColorKey4") = 0
                 End If
                 scSceneCard.Color4 = CInt(.Item("ColorKey4"))
                 If CInt(.Item("ColorKey5")) < 0 Or CInt(.Item("ColorKey5")) > 10 Then
-                    .Item("ColorKey5") = CInt(0)
+                    .Item("ColorKey5") = 0
                 End If
                 scSceneCard.Color5 = CInt(.Item("ColorKey5"))
                 If CInt(.Item("ColorKey6")) < 0 Or CInt(.Item("ColorKey6")) > 10 Then
-                    .Item("ColorKey6") = CInt(0)
+                    .Item("ColorKey6") = 0
                 End If
                 scSceneCard.Color6 = CInt(.Item("ColorKey6"))
 
@@ -1648,11 +1648,11 @@ again2:
                         ' Integer divided by Integer gives a Double in VB, so the fraction keeps
                         ' its decimals.
                         dr.Item("PositionPercentage") = dr("PositionLeft") / nColumn
-                        dr.Item("ColorKey2") = CInt(0)
-                        dr.Item("ColorKey3") = CInt(0)
-                        dr.Item("ColorKey4") = CInt(0)
-                        dr.Item("ColorKey5") = CInt(0)
-                        dr.Item("ColorKey6") = CInt(0)
+                        dr.Item("ColorKey2") = 0
+                        dr.Item("ColorKey3") = 0
+                        dr.Item("ColorKey4") = 0
+                        dr.Item("ColorKey5") = 0
+                        dr.Item("ColorKey6") = 0
                         dr.EndEdit()
                     Next
                     ' Each upgrade writes the file straight away, so it is not repeated on the
@@ -1707,11 +1707,11 @@ again2:
                     tblSceneCardTable.Columns.Add(dc)
                     For Each dr In tblSceneCardTable.Rows
                         dr.BeginEdit()
-                        dr.Item("ColorKey2") = CInt(0)
-                        dr.Item("ColorKey3") = CInt(0)
-                        dr.Item("ColorKey4") = CInt(0)
-                        dr.Item("ColorKey5") = CInt(0)
-                        dr.Item("ColorKey6") = CInt(0)
+                        dr.Item("ColorKey2") = 0
+                        dr.Item("ColorKey3") = 0
+                        dr.Item("ColorKey4") = 0
+                        dr.Item("ColorKey5") = 0
+                        dr.Item("ColorKey6") = 0
                         dr.EndEdit()
                     Next
                     RensaVanMain.WriteScreenPlay(mdsScreenPlay)
