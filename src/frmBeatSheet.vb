@@ -226,7 +226,7 @@ ByVal e As System.EventArgs) Handles cmdSave.Click
     ''' Wired to all fifteen beat boxes despite its name, and it also fires when code writes their
     ''' text, as the reset in FormClosing does.
     ''' </summary>
-    Private Sub txtGenre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBeat9.TextChanged, txtBeat8.TextChanged, txtBeat7.TextChanged, txtBeat6.TextChanged, txtBeat5.TextChanged, txtBeat4.TextChanged, txtBeat3.TextChanged, txtBeat2.TextChanged, txtBeat15.TextChanged, txtBeat14.TextChanged, txtBeat13.TextChanged, txtBeat12.TextChanged, txtBeat11.TextChanged, txtBeat10.TextChanged, txtBeat1.TextChanged
+    Private Sub txtBeat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBeat9.TextChanged, txtBeat8.TextChanged, txtBeat7.TextChanged, txtBeat6.TextChanged, txtBeat5.TextChanged, txtBeat4.TextChanged, txtBeat3.TextChanged, txtBeat2.TextChanged, txtBeat15.TextChanged, txtBeat14.TextChanged, txtBeat13.TextChanged, txtBeat12.TextChanged, txtBeat11.TextChanged, txtBeat10.TextChanged, txtBeat1.TextChanged
         mbIChanged = True
         ' Example: modal session with a genre and all fifteen beats filled gives "&Continue";
         ' clearing any one box, or any non-modal session, gives "&Save".
