@@ -67,8 +67,8 @@ Public Class frmAddSetupPayoff
     ''' page number is on the correct side of mnSceneCardPage.
     ''' </summary>
     Private Sub FillList(ByVal nSetupPayoff As SetupPayoff)
-        Dim rowParent As DataRow
-        Dim rowChild As DataRow
+        Dim rowCard As DataRow
+        Dim rowSceneCard As DataRow
         Dim rowScenePayoff As DataRow
         Dim rowSceneSetup As DataRow
         Dim blnFound As Boolean
@@ -97,12 +97,12 @@ Public Class frmAddSetupPayoff
                         Next
                         If blnFound = False Then
                             If Not rowScenePayoff("SceneCardID") Is System.DBNull.Value Then
-                                ' The loop sets rowChild to the matching scene card, or leaves it
+                                ' The loop sets rowSceneCard to the matching scene card, or leaves it
                                 ' Nothing; that card's heading and page number are used below.
-                                rowChild = Nothing
-                                For Each rowParent In dtbSceneCards.Rows
-                                    If rowParent("SceneCardID") = rowScenePayoff("SceneCardID") Then
-                                        rowChild = rowParent
+                                rowSceneCard = Nothing
+                                For Each rowCard In dtbSceneCards.Rows
+                                    If rowCard("SceneCardID") = rowScenePayoff("SceneCardID") Then
+                                        rowSceneCard = rowCard
                                         Exit For
                                     End If
                                 Next
@@ -110,10 +110,10 @@ Public Class frmAddSetupPayoff
                                 ' A set-up can only pay off at or after its own page. Example: on
                                 ' page 10, a pay-off on page 12 or page 10 is listed, but one on
                                 ' page 8 is not.
-                                If Not rowChild Is Nothing AndAlso rowChild("PageNumber") >= mnSceneCardPage Then
+                                If Not rowSceneCard Is Nothing AndAlso rowSceneCard("PageNumber") >= mnSceneCardPage Then
 
                                     With lsvSetupsPayoffs.Items.Add(rowScenePayoff("PayOff"))
-                                        .SubItems.Add(rowChild("Heading") & ": " & rowChild("Description"))
+                                        .SubItems.Add(rowSceneCard("Heading") & ": " & rowSceneCard("Description"))
                                         ' The two zero-width columns tagged NoSize hold the row's
                                         ' ID and its scene card ID. They are never shown, but they
                                         ' let a selected item be traced back to its records.
@@ -129,19 +129,19 @@ Public Class frmAddSetupPayoff
                         ' Move through and add a list of those that are not paid off
                         If rowSceneSetup("ScenePayOffID") Is System.DBNull.Value Then
                             If Not rowSceneSetup("SceneCardID") Is System.DBNull.Value Then
-                                rowChild = Nothing
-                                For Each rowParent In dtbSceneCards.Rows
-                                    If rowParent("SceneCardID") = rowSceneSetup("SceneCardID") Then
-                                        rowChild = rowParent
+                                rowSceneCard = Nothing
+                                For Each rowCard In dtbSceneCards.Rows
+                                    If rowCard("SceneCardID") = rowSceneSetup("SceneCardID") Then
+                                        rowSceneCard = rowCard
                                         Exit For
                                     End If
                                 Next
                                 ' A pay-off can only follow its set-up. Example: on page 10,
                                 ' set-ups on page 4 or page 10 are listed, but one on page 11 is
                                 ' not.
-                                If Not rowChild Is Nothing AndAlso mnSceneCardPage >= rowChild("PageNumber") Then
+                                If Not rowSceneCard Is Nothing AndAlso mnSceneCardPage >= rowSceneCard("PageNumber") Then
                                     With lsvSetupsPayoffs.Items.Add(rowSceneSetup("Setup"))
-                                        .SubItems.Add(rowChild("Heading") & ": " & rowChild("Description"))
+                                        .SubItems.Add(rowSceneCard("Heading") & ": " & rowSceneCard("Description"))
                                         ' In this mode the column headed ScenePayOffID holds
                                         ' SceneSetupID instead.
                                         .SubItems.Add(rowSceneSetup("SceneSetupID"))
