@@ -609,9 +609,6 @@ Module RensaVanMain
             ElseIf sScript.IndexOfAny(New Char() {Chr(13), Chr(10)}) >= 0 Then
                 sLine = sScript.Substring(0, sScript.IndexOfAny(New Char() {Chr(13), Chr(10)}))
                 sScript = sScript.Substring(Len(sLine) + 1)
-            ElseIf sScript.IndexOf(Chr(10)) >= 0 Then
-                sLine = sScript.Substring(0, sScript.IndexOf(Chr(10)))
-                sScript = sScript.Substring(Len(sLine) + 1)
             Else
                 sLine = sScript
                 sScript = String.Empty

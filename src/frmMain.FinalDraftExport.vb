@@ -227,9 +227,6 @@ Partial Public Class frmMain
                 End If
             Next
 
-            'Close File
-            FileClose(1)
-
         Catch ex As Exception
             statusWindow.Close()
             MessageBox.Show(ex.Message, "Export Screenplay to Final Draft", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -250,8 +250,6 @@ Partial Public Class frmMain
                 MessageBox.Show("You are up to date!", "Check for Updates", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
-
-            oStream.Close()
         Catch ex As Exception
             ' A network error, a missing tag and a short version string all end up here.
             MessageBox.Show("Unable to check for updates at this time.", "Check for Updates", MessageBoxButtons.OK, MessageBoxIcon.Error)
