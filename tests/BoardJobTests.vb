@@ -527,6 +527,13 @@ Public Class BoardJobTests
              End Sub)
     End Sub
 
+    ''' <summary>Drags a card by its corner onto another card's place and lets go.</summary>
+    Private Shared Sub DropOn(ByVal oCard As SceneCard, ByVal oTarget As SceneCard)
+        Run(oCard, "SceneCard_MouseDown", oCard, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Run(oCard, "SceneCard_MouseMove", oCard, New MouseEventArgs(MouseButtons.Left, 0, 10 + oTarget.Left - oCard.Left, 10 + oTarget.Top - oCard.Top, 0))
+        Run(oCard, "SceneCard_MouseUp", oCard, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+    End Sub
+
     <Fact>
     Public Sub CardDroppedOnAnotherIsShiftedRightAndAllIsLostGivesTheGenreTip()
         OnUi(Sub()
@@ -541,19 +548,14 @@ Public Class BoardJobTests
                                           sTopic = h.lblTopic.Text
                                           h.cmdOK.PerformClick()
                                       End Sub)
-                     Run(oCard, "SceneCard_MouseDown", oCard, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-                     Run(oCard, "SceneCard_MouseMove", oCard, New MouseEventArgs(MouseButtons.Left, 0, 10 + oLost.Left - oCard.Left, 10 + oLost.Top - oCard.Top, 0))
-                     Run(oCard, "SceneCard_MouseUp", oCard, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                     DropOn(oCard, oLost)
                  End Using
                  RensaVanMain.gbAutoTips = False
                  Assert.Equal(oLost.Left + 15, oCard.Left)
                  Assert.Equal("Buddy Love: All Is Lost", sTopic.Trim)
                  ' A card pushed on by the shift keeps its new place when the board is saved.
                  Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
-                 Dim oPushed = Card(oBoard, "Bad Guys")
-                 Run(oPushed, "SceneCard_MouseDown", oPushed, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-                 Run(oPushed, "SceneCard_MouseMove", oPushed, New MouseEventArgs(MouseButtons.Left, 0, 10 + oLost.Left - oPushed.Left, 10 + oLost.Top - oPushed.Top, 0))
-                 Run(oPushed, "SceneCard_MouseUp", oPushed, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                 DropOn(Card(oBoard, "Bad Guys"), oLost)
                  Assert.Equal(oLost.Left + 30, oCard.Left)
                  Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
                  Assert.Equal(oCard.Left, CInt(Saved(oBoard).Tables("tblSceneCard").Select("SceneCardID = " & oCard.SceneCardID).Single()("PositionLeft")))
