@@ -102,6 +102,7 @@ Public Class frmLegend
         Dim ctlThis As Control
         Dim dtb As DataTable = dbApplication.Tables("tblLegend")
         Dim drw As DataRow
+        Dim bChanged(9) As Boolean
 
         For i As Integer = 0 To 9
             If Controls("pnl" & i.ToString).Controls("lblColor" & i.ToString).BackColor.ToArgb <> Color.White.ToArgb Then
@@ -128,11 +129,10 @@ Public Class frmLegend
         Dim r As Integer = -1
         For Each drw In dtb.Rows
             r += 1
-            ' The label's Tag is reused as a changed flag, True when the stored colour differs
-            ' from the swatch, for the card pass below.
-            Controls("pnl" & r.ToString).Controls("lblColor" & r.ToString).Tag = False
+            ' bChanged(r) is True when the stored colour differs from the swatch, for the card pass
+            ' below; the label's Tag keeps its row number for selection mode.
             If drw("Color") <> Controls("pnl" & r.ToString).Controls("lblColor" & r.ToString).BackColor.ToArgb Then
-                Controls("pnl" & r.ToString).Controls("lblColor" & r.ToString).Tag = True
+                bChanged(r) = True
             End If
             drw.BeginEdit()
             drw("Color") = Controls("pnl" & r.ToString).Controls("lblColor" & r.ToString).BackColor.ToArgb
@@ -146,7 +146,7 @@ Public Class frmLegend
         ' example, a change on the third row (r = 2) reassigns 3 to those cards, or 0 if that row
         ' was cleared to white.
         For r = 0 To 9
-            If Controls("pnl" & r.ToString).Controls("lblColor" & r.ToString).Tag = True Then
+            If bChanged(r) Then
                 For Each fThis As Form In Application.OpenForms
                     If TypeOf (fThis) Is frmMovieBoard Then
                         ' Only controls placed directly on the board form are scanned.

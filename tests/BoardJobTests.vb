@@ -139,6 +139,16 @@ Public Class BoardJobTests
                  End Using
                  Assert.Equal(3, oCard.Color2)
                  Assert.Equal(-25492, oCard.lblColor2.BackColor.ToArgb)
+                 ' A meaning changed and saved in the picker, then a colour picked.
+                 Using d As New DialogDriver
+                     d.On(Of frmLegend)(Sub(f)
+                                            f.txtMeaning2.Text &= " motifs"
+                                            f.cmdSave.PerformClick()
+                                            Run(f, "lblColor0_Click", f.Controls("pnl1").Controls("lblColor1"), EventArgs.Empty)
+                                        End Sub)
+                     Run(oCard, "ColorLabel_Click", oCard.lblColor3, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+                 End Using
+                 Assert.Equal(2, oCard.Color3)
                  Run(oBoard, "mnuSaveScreenplay_Click", Nothing, EventArgs.Empty)
                  Dim r = Saved(oBoard).Tables("tblSceneCard").Select("SceneCardID = " & oCard.SceneCardID).Single
                  Assert.Equal(3, CInt(r("ColorKey2")))
