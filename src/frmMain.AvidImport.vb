@@ -82,8 +82,8 @@ Partial Public Class frmMain
       For Each strLine In strArrayOfLines
          strHeading = strLine.Trim(New Char() {" "c, vbCrLf, vbLf, vbCr})
          If strHeading.IndexOf("PAGE#") >= 0 Then
-            intEndOfFirstPage = CInt(strHeading.Substring((strHeading.IndexOf("PAGE#") + 5), (strHeading.IndexOf("ENDPAGE") - (strHeading.IndexOf("PAGE#") + 5))))
-            bool3rdPersonWrittenIn = True
+            bool3rdPersonWrittenIn = strHeading.IndexOf("ENDPAGE") > strHeading.IndexOf("PAGE#") AndAlso Integer.TryParse(strHeading.Substring((strHeading.IndexOf("PAGE#") + 5), (strHeading.IndexOf("ENDPAGE") - (strHeading.IndexOf("PAGE#") + 5))), intEndOfFirstPage)
+            If Not bool3rdPersonWrittenIn Then Exit For
          End If
       Next strLine
 
@@ -190,7 +190,7 @@ Partial Public Class frmMain
                      strPageCount = CStr((strHeading.Substring((strHeading.IndexOf("PAGE#") + 5), (strHeading.IndexOf("ENDPAGE") - (strHeading.IndexOf("PAGE#") + 5)))))
                   End If
                Else
-                  strHeading = strLine.Substring(1, 14).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed})
+                  strHeading = Mid(strLine, 2, 14).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed})
                   If strHeading.Length > 0 Then
                      If Not blnIsFirstSceneCard Then
                         'write out last page contents...
@@ -211,7 +211,7 @@ Partial Public Class frmMain
                      sHeading = strLine.Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed})
                      sHeading = Mid(sHeading, Len(strHeading) + 1)
                      'remove trailing data
-                     sHeading = sHeading.Substring(0, (Len(sHeading) - (Len(strHeading) + 1)))
+                     sHeading = sHeading.Substring(0, Math.Max(0, Len(sHeading) - (Len(strHeading) + 1)))
                      'remove any leading data
                      sHeading = sHeading.Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed})
 
@@ -227,11 +227,11 @@ Partial Public Class frmMain
                         strHeading = strLine.Substring(0, 35).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab})
                         If strHeading.Length = 0 Then
                            'potential character name - could be parenthetical, check for "("
-                           If strLine.Substring(36, 2).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab}).Length <> 0 Then
+                           If Mid(strLine, 37, 2).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab}).Length <> 0 Then
                               'check for "(" at starting position 36...if there then a parenthetical 
                               'In Avid parenthetical start at position...thus '(' should be in character position
                               '      37 (-1 because indexed at zero...)
-                              If strLine.Substring(36, 2).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab}).IndexOf("(") = 0 Then
+                              If Mid(strLine, 37, 2).Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab}).IndexOf("(") = 0 Then
                                  'is it a parenthetical
                                  strDialogue = strDialogue + "           " + strLine.Trim(New Char() {" "c, vbCrLf, vbLf, vbCr, vbFormFeed, vbTab}) + vbLf
                               Else
@@ -313,17 +313,22 @@ Partial Public Class frmMain
             strScriptText = strScriptText + strDialogue + vbCrLf + vbCrLf
          End If
       End If
-      drSceneCardAvid("Script") = strScriptText
-      drSceneCardAvid("PositionWidth") = 184
-      drSceneCardAvid("Description") = String.Empty
-      drSceneCardAvid("Notes") = String.Empty
-      drSceneCardAvid("EmotionalChange") = String.Empty
-      drSceneCardAvid("Conflict") = String.Empty
+      ' A script without scene headings has no card to end.
+      If Not drSceneCardAvid Is Nothing Then
+         drSceneCardAvid("Script") = strScriptText
+         drSceneCardAvid("PositionWidth") = 184
+         drSceneCardAvid("Description") = String.Empty
+         drSceneCardAvid("Notes") = String.Empty
+         drSceneCardAvid("EmotionalChange") = String.Empty
+         drSceneCardAvid("Conflict") = String.Empty
+      End If
 
       drScreenPlay("PageCount") = strPageCount
       drScreenPlay("FormWidth") = 1000
-      drSceneCardAvid("SceneCardID") = RensaVanMain.GetNewSceneCardID(dsTempScreenPlay.Tables("tblSceneCard"))
-      dtSceneCard.Rows.Add(drSceneCardAvid)
+      If Not drSceneCardAvid Is Nothing Then
+         drSceneCardAvid("SceneCardID") = RensaVanMain.GetNewSceneCardID(dsTempScreenPlay.Tables("tblSceneCard"))
+         dtSceneCard.Rows.Add(drSceneCardAvid)
+      End If
 
       nAct1Start = 1
       nAct2a_End = CInt(CDbl(strPageCount) / 2)

@@ -234,6 +234,9 @@ Public Class ListJobTests
                      " 1.            INT. BANK - NIGHT                         1.",
                      "               They run into the vault.",
                      "",
+                     New String(" "c, 35) & "Q",
+                     "                         Hello.",
+                     "",
                      "PAGE#6ENDPAGE",
                      " 2.            EXT. STREET - DAY                         2.",
                      "               Sirens.",
@@ -243,6 +246,15 @@ Public Class ListJobTests
                  Assert.Equal({"INT. BANK - NIGHT", "EXT. STREET - DAY"}, cards.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Heading"))))
                  Assert.Equal({1S, 6S}, cards.Rows.Cast(Of DataRow).Select(Function(r) CShort(r("PageNumber"))))
                  Assert.Contains("They run into the vault.", CStr(cards.Rows(0)("Script")))
+                 Assert.Contains(vbTab & vbTab & "Q" & vbCrLf & vbTab & "Hello.", CStr(cards.Rows(0)("Script")))
+                 ' Short lines of a title page at the left, and a script without scene headings.
+                 File.WriteAllText(sFolder & "Title Page.txt", String.Join(vbCrLf, {"Jo Writer", "555-0100", "PAGE#1ENDPAGE",
+                     " 1.            INT. BANK - NIGHT                         1.", "", "PAGE#6ENDPAGE", ""}))
+                 RunWithFile("mnuImportFromFinalDraftAvid_Click", sFolder & "Title Page.txt", 0)
+                 Assert.Contains("INT. BANK - NIGHT", CardsOf("Title Page").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Heading"))))
+                 File.WriteAllText(sFolder & "No Scenes.txt", String.Join(vbCrLf, {"PAGE#1ENDPAGE", "               They run.", "", "PAGE#6ENDPAGE", ""}))
+                 RunWithFile("mnuImportFromFinalDraftAvid_Click", sFolder & "No Scenes.txt", 0)
+                 Assert.Equal(0, CardsOf("No Scenes").Rows.Count)
              End Sub)
     End Sub
 
@@ -350,6 +362,11 @@ Public Class ListJobTests
                  File.WriteAllText(sFolder & "Short.txt", "PAGE#3ENDPAGE" & vbCrLf & " 1.            INT. BANK - NIGHT                         1." & vbCrLf)
                  msgs = RunWithFile("mnuImportFromFinalDraftAvid_Click", sFolder & "Short.txt")
                  Assert.Equal("The script you are importing must have at least four pages.", msgs.Single)
+                 For Each sMarker In {"PAGE#1", "PAGE#oneENDPAGE"}
+                     File.WriteAllText(sFolder & "Short.txt", sMarker & vbCrLf & "PAGE#6ENDPAGE" & vbCrLf & " 1.            INT. BANK - NIGHT                         1." & vbCrLf)
+                     msgs = RunWithFile("mnuImportFromFinalDraftAvid_Click", sFolder & "Short.txt")
+                     Assert.StartsWith("Unable to identify the page numbers.", msgs.Single)
+                 Next
                  Assert.Equal(0, Main.lsvScreenplays.Items.Count)
              End Sub)
     End Sub
