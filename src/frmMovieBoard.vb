@@ -3217,9 +3217,10 @@ again2:
 
     ''' <summary>
     ''' Each tick runs a full SaveScreenPlay, with its progress form, even when nothing has changed.
+    ''' A new screenplay is saved only once its first title window has given it an ID.
     ''' </summary>
     Private Sub autoSaveTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles autoSaveTimer.Tick
-        SaveScreenPlay()
+        If mnScreenPlayID >= 0 Then SaveScreenPlay()
     End Sub
 
 #End Region

@@ -416,7 +416,10 @@ Public Class BoardJobTests
         OnUi(Sub()
                  NewDataFolder()
                  RensaVanMain.gsAutoSaveInterval = "1"
-                 Dim oBoard = NewScreenplay("Heist")
+                 ' The timer also ticks while the first title window and beat sheet are open.
+                 Dim errors As New List(Of Exception)
+                 Dim oBoard = NewScreenplay("Heist", Sub(b) errors.Add(Record.Exception(Sub() Run(b, "autoSaveTimer_Tick", Nothing, EventArgs.Empty))))
+                 Assert.Equal(New Exception() {Nothing, Nothing}, errors.ToArray)
                  Dim oTimer As Timer = oBoard.autoSaveTimer
                  Assert.True(oTimer.Enabled)
                  Assert.Equal(60000, oTimer.Interval)

@@ -91,16 +91,19 @@ Public Module TestSupport
 
     ''' <summary>
     ''' Makes a new screenplay through File > New, answering its title, beat sheet and tip
-    ''' dialogs, and returns its board.
+    ''' dialogs, and returns its board; inDialog, if given, runs first in the title window and the
+    ''' beat sheet.
     ''' </summary>
-    Public Function NewScreenplay(ByVal sTitle As String) As MovieBoard.frmMovieBoard
+    Public Function NewScreenplay(ByVal sTitle As String, Optional ByVal inDialog As Action(Of MovieBoard.frmMovieBoard) = Nothing) As MovieBoard.frmMovieBoard
         Using d As New DialogDriver
             d.On(Of MovieBoard.frmTitleLogLine)(Sub(f)
+                                                    inDialog?.Invoke(f.MyMovieBoard)
                                                     f.txtTitle.Text = sTitle
                                                     f.txtLogLine.Text = "A thief must steal back her own past."
                                                     f.cmdSave.PerformClick()
                                                 End Sub)
             d.On(Of MovieBoard.frmBeatSheet)(Sub(f)
+                                                 inDialog?.Invoke(f.myMovieBoard)
                                                  f.cmbGenre.SelectedIndex = 0
                                                  For i As Integer = 1 To 15
                                                      f.Controls("txtBeat" & i).Text = "Beat " & i
