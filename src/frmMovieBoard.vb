@@ -1388,8 +1388,8 @@ again2:
     ''' Loads or creates the screenplay. It starts the autosave timer, then either creates a new
     ''' screenplay from the title and beat-sheet dialogs or reads the stored file and upgrades
     ''' missing columns. It insists on a logline, a genre and all fifteen beats, restores the window
-    ''' geometry and builds the cards. Returns False whenever the user cancels or leaves required
-    ''' data empty, after closing the board.
+    ''' geometry and builds the cards. Returns False whenever the user cancels, leaves required
+    ''' data empty or the screenplay cannot be loaded, after closing the board.
     ''' </summary>
     Private Function GetScreenPlay() As Boolean
         Const BEATCOUNT As Integer = 15
@@ -1983,11 +1983,13 @@ again2:
                     mbIsLoading = False
                 End If
             End If
-            ' The Catch shows any load error but the function still returns True, so the caller
-            ' keeps a board whose content may be incomplete.
             frmMain.Cursor = Cursors.Arrow
         Catch ex As Exception
+            ' A load error is shown and closes the board, as giving up does.
             MessageBox.Show(ex.ToString)
+            frmMain.Cursor = Cursors.Arrow
+            Me.Close()
+            Return False
         End Try
         ' A Move event fired while positioning the form would leave mbMoving set and cause the
         ' next ResizeEnd to be ignored. Clearing it here prevents that.

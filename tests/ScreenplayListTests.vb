@@ -41,15 +41,27 @@ Public Class ScreenplayListTests
     End Sub
 
     <Fact>
-    Public Sub OpenWithNothingSelectedTellsTheUser()
+    Public Sub OpenWithNothingSelectedOrItsFileMissingTellsTheUser()
         OnUi(Sub()
-                 NewDataFolder()
+                 Dim sFolder = NewDataFolder()
                  Using d As New DialogDriver
                      d.Answer("OK")
                      Run(Main, "mnuFOpenScreenplay_Click", Nothing, EventArgs.Empty)
                      Assert.Equal("Please select a screenplay to Open.", d.Messages.Single)
                  End Using
                  Assert.Empty(Application.OpenForms.OfType(Of frmMovieBoard))
+                 Dim oBoard = NewScreenplay("Heist")
+                 Dim nID As Integer = oBoard.ScreenPlayID
+                 CloseBoard(oBoard)
+                 File.Delete(sFolder & "RensaVanScreenPlay" & nID & ".stc")
+                 SelectScreenplay("Heist")
+                 Using d As New DialogDriver
+                     d.Answer("OK")
+                     Run(Main, "mnuFOpenScreenplay_Click", Nothing, EventArgs.Empty)
+                     Assert.StartsWith("System.IO.FileNotFoundException", d.Messages.Single)
+                 End Using
+                 Assert.False(Main.mnuScreenplay1.Visible)
+                 Assert.Equal(Cursors.Arrow, Main.Cursor)
              End Sub)
     End Sub
 
