@@ -367,8 +367,8 @@ Public Class frmMovieBoard
     ''' <summary>
     ''' Removes a card's row together with its setup and payoff rows from the DataSet, writes the
     ''' file and refreshes the litter box list. It does not touch controls, so DeleteSceneCard
-    ''' removes the control separately. Setups elsewhere that point at this card's payoffs are left
-    ''' unchanged.
+    ''' removes the control separately. Setups elsewhere that point at this card's payoffs are
+    ''' unlinked.
     ''' </summary>
     Public Sub DeleteSceneRecord(ByVal nSceneCardID As Integer)
         Dim rScreenPlay As DataRow
@@ -390,6 +390,12 @@ Public Class frmMovieBoard
 again:
         For Each rScreenPlay In tblScenePayoffTable.Rows
             If rScreenPlay.Item("SceneCardID") = nSceneCardID Then
+                For Each rSetup As DataRow In tblSceneSetupTable.Rows
+                    If rSetup.Item("ScenePayoffID") Is DBNull.Value Then
+                    ElseIf rSetup.Item("ScenePayoffID") = rScreenPlay.Item("ScenePayoffID") Then
+                        rSetup.Item("ScenePayoffID") = DBNull.Value
+                    End If
+                Next
                 rScreenPlay.Delete()
                 GoTo again
             End If

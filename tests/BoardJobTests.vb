@@ -519,6 +519,9 @@ Public Class BoardJobTests
                  Dim oBoard = NewScreenplay("Heist")
                  Dim oCard = Card(oBoard, "Catalyst")
                  Dim nID = oCard.SceneCardID
+                 ' A set-up on another card pays off on the card that is deleted.
+                 oBoard.mdsScreenPlay.Tables("tblScenePayoff").Rows.Add(1, nID, "The gun goes off")
+                 oBoard.mdsScreenPlay.Tables("tblSceneSetup").Rows.Add(1, Card(oBoard, "Set-up").SceneCardID, "The gun in the drawer", 1)
                  oCard.txtSceneHeading.Select()
                  Using d As New DialogDriver
                      d.Answer("Yes")
@@ -537,6 +540,7 @@ Public Class BoardJobTests
                  Assert.Equal(0, oBox.lsvScenes.Items.Count)
                  Assert.Equal(14, oBoard.SceneCardCount)
                  Assert.Empty(Saved(oBoard).Tables("tblSceneCard").Select("SceneCardID = " & nID))
+                 Assert.Equal(DBNull.Value, Saved(oBoard).Tables("tblSceneSetup").Rows.Cast(Of DataRow).Single()("ScenePayoffID"))
              End Sub)
     End Sub
 
