@@ -313,6 +313,9 @@ Partial Public Class frmMain
             strScriptText = strScriptText + strDialogue + vbCrLf + vbCrLf
          End If
       End If
+      drScreenPlay("PageCount") = strPageCount
+      drScreenPlay("FormWidth") = 1000
+
       ' A script without scene headings has no card to end.
       If Not drSceneCardAvid Is Nothing Then
          drSceneCardAvid("Script") = strScriptText
@@ -321,11 +324,6 @@ Partial Public Class frmMain
          drSceneCardAvid("Notes") = String.Empty
          drSceneCardAvid("EmotionalChange") = String.Empty
          drSceneCardAvid("Conflict") = String.Empty
-      End If
-
-      drScreenPlay("PageCount") = strPageCount
-      drScreenPlay("FormWidth") = 1000
-      If Not drSceneCardAvid Is Nothing Then
          drSceneCardAvid("SceneCardID") = RensaVanMain.GetNewSceneCardID(dsTempScreenPlay.Tables("tblSceneCard"))
          dtSceneCard.Rows.Add(drSceneCardAvid)
       End If
